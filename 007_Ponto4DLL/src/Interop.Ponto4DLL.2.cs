@@ -114,6 +114,9 @@ namespace Ponto4DLL
         [System.Runtime.InteropServices.DispIdAttribute(1610809352)]
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
         public virtual extern string DLLExecutaBackup([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string caminho, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] ref System.DateTime PeriodoINI, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] ref System.DateTime PeriodoFim);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1745027072)]
+        public virtual extern string CaminhoAplicacao { [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] get; [param: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -279,6 +282,12 @@ namespace Ponto4DLL
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(1610809363)]
         public virtual extern void MarcaVisto([System.Runtime.InteropServices.InAttribute()] int Id, [System.Runtime.InteropServices.InAttribute()] bool Visto);
+        
+        public virtual extern event __clsSOLICITACOES_WEB_SolicitaEquipamentoEventHandler SolicitaEquipamento;
+        
+        public virtual extern event __clsSOLICITACOES_WEB_SolicitaMotivoDescarteEventHandler SolicitaMotivoDescarte;
+        
+        public virtual extern event __clsSOLICITACOES_WEB_SolicitaMotivoInclusaoEventHandler SolicitaMotivoInclusao;
     }
     
     [System.Runtime.InteropServices.GuidAttribute("899840B9-FE81-4BBB-9F58-3E262FEAB9DA")]

@@ -22,6 +22,8 @@ namespace Ponto4DLL
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030008)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string DLLExecutaBackup([In, Out, MarshalAs(UnmanagedType.BStr)] ref string caminho, [In, Out] ref DateTime PeriodoINI, [In, Out] ref DateTime PeriodoFim);
+        [DispId(0x68030000)]
+        string CaminhoAplicacao { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
     }
 
     [ComImport, Guid("E62D6BE9-9A8D-4901-A598-108FEF94F200"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]

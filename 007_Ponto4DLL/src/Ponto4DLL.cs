@@ -166,6 +166,16 @@ namespace Ponto4DLL
         bool TemEquipsForaPortaria();
         [DispId(0x60030082)]
         bool EhEquipamentoOnline();
+        bool NaoExibirMensagem { get; set; }
+        short Id { get; set; }
+        string Numero { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        short PortaCOM { get; set; }
+        string IP { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        string CaminhoIPDinamico { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        short Modelo { get; }
+        bool SalvarBatidasTabelaTemporaria { get; set; }
+        bool ManterSincronizado { get; }
+        bool ReportarEventosOnline { get; }
     }
 
     [Guid("821C7878-5A46-4E72-B729-81497C65932C")]
