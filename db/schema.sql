@@ -45,6 +45,9 @@ create table abonos_parciais (
   id integer primary key, funcionario_id integer, data datetime, hora_inicio text, hora_fim text,
   justificativa_id integer, tipo boolean not null default 0);
 
+-- Punch records that an accepted request included by hand (tipo 1) or set aside (tipo 3), with the motive and equipment given.
+create table fonte_dados (id integer primary key, funcionario_id integer, data datetime, hora text, equipamento_id integer, tipo integer, motivo text);
+
 create table sobre_aviso (id integer primary key, funcionario_id integer, data datetime, inicio text, fim text);
 
 create table equipamentos (

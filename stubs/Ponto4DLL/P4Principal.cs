@@ -6,7 +6,10 @@ namespace Ponto4DLL
 
     public partial class P4Principal : clsP4_PRINCIPAL
     {
-        public bool Inicializar(ref bool UsaComunicacaoOnline) { return true; }
+        // The folder of psec.dat that the other classes of the DLL work on.
+        internal static string Caminho;
+
+        public bool Inicializar(ref bool UsaComunicacaoOnline) { Caminho = CaminhoAplicacao; return true; }
         public void Finalizar() { }
         public string ImportaBatidasIntegracao() { return ""; }
         public string ReconectarBancoDeDados() { return ""; }
