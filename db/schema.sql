@@ -66,3 +66,7 @@ create table agenda_comunicacao (
   receber_registros boolean not null default 0, resultado text);
 
 create table agenda_comunicacao_equips (id integer primary key, agenda_id integer, equipamento_id integer);
+
+create table acessos_negados (
+  id integer primary key, n_identificador text, data datetime, hora text, motivo text, equipamento_id integer,
+  saida boolean not null default 0);

@@ -333,7 +333,7 @@ Class Inner
 
     Private Function RetornaConfig(ByVal codigo As String) As sConfig
         RetornaConfig = New sConfig
-        Using leitor As New IO.StreamReader(CaminhoAplicacao & "InnerCom\config" & Integer.Parse(codigo).ToString("000") & ".ini")
+        Using leitor As New IO.StreamReader(Online.CaminhoAplicacao & "InnerCom\config" & Integer.Parse(codigo).ToString("000") & ".ini")
             With leitor
                 .ReadLine()
                 RetornaConfig.teclado = Byte.Parse(.ReadLine())

@@ -1,5 +1,5 @@
 Imports System.ServiceModel
-Imports galnelia.database.clsDBA
+Imports Secullum.DBA.clsDBA
 Imports System.Windows.Forms
 Imports Kernel7x
 Imports System.IO
@@ -25,7 +25,7 @@ Public Class Online
     Const CONFIG_USAR_DATAHORA_EQUIPS As String = "OnlineUsarDataEquip"
     Dim gravar_negados As Boolean
     Const CONFIG_GRAVAR_NEGADOS As String = "OnlineGravarNegados"
-    Dim WithEvents oTCP As New EsListener
+    Dim WithEvents oTCP As New TCP
     Const NUMERO_PORTA_TCP_REC As Int32 = 4951
     Const CONFIG_IP_SERVIDOR_MANUAL As String = "IPServidorManual"
     Const CONFIG_IP_SERVIDOR As String = "IPServidor"
@@ -195,7 +195,7 @@ Public Class Online
                 log_comu.SalvarLinha(LogComunicacao.TipoRegistro.Evento, "Finaliza - Equipamento: " & eq.Codigo)
             Next
 
-            oTCP.Close()
+            oTCP.PararEscutarPorta()
             mSERVICE_HOST.Close()
             If Not IsNothing(thrTOPDATA) Then thrTOPDATA.Join()
             If Not IsNothing(thrCARREGA_DIGITAIS) Then thrCARREGA_DIGITAIS.Join()
@@ -751,7 +751,7 @@ Public Class Online
 #End Region
 
 #Region "Comunicação Inner e ServicoES"
-    Private Sub oTCP_ChegouDados(ByVal ESData As String) Handles oTCP.DataArrival
+    Private Sub oTCP_ChegouDados(ByVal ESData As String) Handles oTCP.ChegouDados
         Try
             Dim indice_equip As Integer
             If ESData.ToUpper.StartsWith("OFF") Then

@@ -1,7 +1,7 @@
 Imports System.Net.Sockets
 Imports System.Net
 Imports System.Text
-Imports Ponto4Online.Logger
+Imports Ponto4Online.Log
 
 Class TCP
 

@@ -12,8 +12,50 @@ namespace Ponto4DLL
         public bool Inicializar(ref bool UsaComunicacaoOnline) { Caminho = CaminhoAplicacao; return true; }
         public void Finalizar() { }
         public string ImportaBatidasIntegracao() { return ""; }
-        public string ReconectarBancoDeDados() { return ""; }
-        public bool ConsultaAcessoFuncionario(string nIdentificador, bool saida, bool AcessoMaster, int IDEquipamento, byte Funcao, bool UsouTeclado, ref string MsgDisplay, DateTime DataHora) { return false; }
+        // "" when psec.dat answers again, else the error.
+        public string ReconectarBancoDeDados()
+        {
+            try { new Acesso(CaminhoAplicacao).Consulta("select count(*) from configs", 0); return ""; }
+            catch (Exception ex) { return ex.Message; }
+        }
+        // Allowed for a known employee (funcionarios.n_identificador) who is not hidden (invisivel); the display
+        // message is two lines of 16 characters, the second one the reason of a denial.
+        public bool ConsultaAcessoFuncionario(string nIdentificador, bool saida, bool AcessoMaster, int IDEquipamento, byte Funcao, bool UsouTeclado, ref string MsgDisplay, DateTime DataHora)
+        {
+            System.Data.DataTable dt;
+            try { dt = new Acesso(CaminhoAplicacao).Consulta("select nome, invisivel from funcionarios where n_identificador = @p0", nIdentificador); }
+            catch (Exception) { MsgDisplay = " Falha processo    do servidor  "; return false; }
+            bool liberado = dt.Rows.Count > 0 && !Convert.ToBoolean(dt.Rows[0]["invisivel"]);
+            string linha1 = liberado ? Convert.ToString(dt.Rows[0]["nome"]) : "Acesso negado";
+            string linha2 = liberado ? (saida ? "Saida " : "Entrada ") + DataHora.ToString("HH:mm") : dt.Rows.Count == 0 ? "Nao cadastrado" : "Bloqueado";
+            MsgDisplay = Linha(linha1) + Linha(linha2);
+            return liberado;
+        }
+
+        static string Linha(string texto) { return (texto.Length > 16 ? texto.Substring(0, 16) : texto).PadRight(16); }
+
+        // psec.dat of the application folder, queried with one parameter.
+        class Acesso : Secullum.DBA.clsACCESS
+        {
+            public Acesso(string pasta) : base("Data Source=" + pasta + "psec.dat;") { }
+
+            public System.Data.DataTable Consulta(string sql, object valor)
+            {
+                using (System.Data.Common.DbConnection c = NovaConexao())
+                using (System.Data.Common.DbCommand cmd = c.CreateCommand())
+                {
+                    c.Open();
+                    cmd.CommandText = sql;
+                    System.Data.Common.DbParameter p = cmd.CreateParameter();
+                    p.ParameterName = Parametro(0);
+                    p.Value = valor;
+                    cmd.Parameters.Add(p);
+                    System.Data.DataTable dt = new System.Data.DataTable();
+                    using (System.Data.Common.DbDataReader r = cmd.ExecuteReader()) dt.Load(r);
+                    return dt;
+                }
+            }
+        }
         public string DLLExecutaBackup(ref string caminho, ref DateTime PeriodoINI, ref DateTime PeriodoFim) { return ""; }
         public string CaminhoAplicacao { get; set; }
     }
