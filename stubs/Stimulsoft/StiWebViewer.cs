@@ -50,8 +50,8 @@ namespace Stimulsoft.Report.Web
             {
                 writer.Write("<table border=\"1\" cellspacing=\"0\" cellpadding=\"3\" style=\"border-collapse:collapse; margin:10px auto;\">");
                 writer.Write("<caption>" + HttpUtility.HtmlEncode(tabela.TableName) + "</caption>");
-                // A single column needs no header: the caption names it.
-                if (tabela.Columns.Count > 1)
+                // A single column named as its table needs no header: the caption names it.
+                if (tabela.Columns.Count != 1 || tabela.Columns[0].ColumnName != tabela.TableName)
                 {
                     writer.Write("<tr>");
                     foreach (DataColumn coluna in tabela.Columns)
