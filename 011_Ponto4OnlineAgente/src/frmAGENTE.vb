@@ -43,7 +43,9 @@ Public Class frmAGENTE
         mNotifyIcon.Icon = Me.Icon
         mNotifyIcon.Text = Me.Text
 
-        mServiceController.ServiceName = "Ponto4Online"
+        ' The constructor takes the name without closing a handle first (setting ServiceName on an
+        ' open controller closes it, which Mono does not implement).
+        mServiceController = New ServiceProcess.ServiceController("Ponto4Online")
     End Sub
 
     Private Sub AjustaTela()
