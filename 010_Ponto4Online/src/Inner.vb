@@ -614,12 +614,12 @@ Class Inner
                                 Else
                                     ' This runs only when no data arrived, and sends at most
                                     ' one PingOnLine every 3 seconds per terminal. A failed
-                                    ' ping drops the terminal back to Conectar without raising
-                                    ' MudouEstado. It then repeats the whole configuration and
-                                    ' offline collection.
+                                    ' ping drops the terminal back to Conectar. It then
+                                    ' repeats the whole configuration and offline collection.
                                     If (Now - TempoVerificaNoOnline(I)).TotalSeconds > 3 Then
                                         TempoVerificaNoOnline(I) = Now
                                         If Not PingOnLine(Integer.Parse(lstInners(I).codigo)) = RET_COMANDO_OK Then
+                                            RaiseEvent MudouEstado(lstInners(I).codigo, EstadoOnline.Conectar)
                                             Estado(I) = EstadoOnline.Conectar
                                         End If
                                     End If

@@ -59,11 +59,12 @@ static void registra(int inner, const char *fmt, ...)
     fclose(f);
 }
 
-/* The terminal answers when the port is open and it is not switched off. */
+/* The terminal answers when the port is open and it is not switched off; each exchange takes a few milliseconds. */
 static int responde(int inner)
 {
     char nome[1024];
     if (!porta_aberta) return PORTA_NAOABERTA;
+    usleep(5000);
     arquivo(nome, sizeof nome, inner, "down");
     return access(nome, F_OK) == 0 ? ERRO : OK;
 }

@@ -144,8 +144,8 @@ Namespace HenryPrismaPrimme
             Dim tamanhoBuffer As Integer
             Dim indice As Integer = 0
 
-            'Passa por todas as informações retornadas, a partir do início
-            For tamanhoBuffer = 0 To bufferComu.Length - 3
+            'Passa por todas as informações retornadas, depois do 0x02 e dos 2 bytes de tamanho
+            For tamanhoBuffer = 3 To bufferComu.Length - 3
                 If bufferComu(tamanhoBuffer) = PC_SEPARADOR_BYTE Then
                     indice += 1
 
