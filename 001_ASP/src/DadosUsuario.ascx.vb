@@ -117,7 +117,7 @@ Partial Class Paginas_DadosUsuario
         End If
 
         ' Adicionado este tratamento de filtar pela estrutura no TOP da Tela.
-        If Session("SELTEVIO_WELSALOR") And sb.Length > 0 Then
+        If Session("SELTEVIO_FMM") And sb.Length > 0 Then
 
             ' An empty or non-positive filter id adds no unit restriction.
             If Session("FiltroEstruturaId") <> String.Empty Then
@@ -184,8 +184,8 @@ Partial Class Paginas_DadosUsuario
 
             div_pis.Visible = Not Session("DALDAREN_SJC")
 
-            divFiltroEstruturas.Visible = Session("SELTEVIO_WELSALOR") And divFuncionario.Visible
-            If Session("SELTEVIO_WELSALOR") Then
+            divFiltroEstruturas.Visible = Session("SELTEVIO_FMM") And divFuncionario.Visible
+            If Session("SELTEVIO_FMM") Then
                 CarregaNomeEstruturaAtual()
             End If
         End If

@@ -71,6 +71,8 @@ Public Class Paginas_pgLogin
                 Me.Session("UsuarioEstruturaCodigo") = user.estrutura_codigo
                 Me.Session("SolicitacoesWeb") = user.solicitacoes_web
                 Me.Session("SomenteVisto") = user.somente_visto
+                ' A String, as its readers compare it with "True": whether the user heads a structure.
+                Me.Session("UsuarioEhGerente") = (user.estrutura_id <> 0).ToString()
                 Dim banco As New BancoDeDados(Server.MapPath("..\"))
                 ' A substring test, so one config_especial value can switch on several of these
                 ' flags.

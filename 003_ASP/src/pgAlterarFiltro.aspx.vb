@@ -19,7 +19,7 @@ Partial Public Class Paginas_pgAlterarFiltro
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not Session("SELTEVIO_FMM") Then
-            Response.Redirect("~/PgCalculos.aspx")
+            Response.Redirect("~/Paginas/pgCalculos.aspx")
         End If
 
         If Not Page.IsPostBack Then

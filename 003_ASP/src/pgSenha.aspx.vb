@@ -1,4 +1,4 @@
-Imports Galnelia.DBA
+Imports Secullum.DBA
 
 Public Class Paginas_pgSenha
     Inherits PaginaPadrao

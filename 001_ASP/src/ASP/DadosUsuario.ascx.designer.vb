@@ -20,7 +20,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/Paginas/DadosUsuario.ascx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 __initialized = True
             End If
         End Sub

@@ -9,7 +9,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class paginas_pgsolicitacoesweb_aspx
     Inherits Global.Paginas_pgSolicitacoesWeb
-    Implements System.Web.IHttpAsyncHandler
+    ' Served as a synchronous handler: Mono has no AspCompat (STA) request mode.
 
     Private Shared __initialized As Boolean
 
@@ -1937,12 +1937,12 @@ Public Class paginas_pgsolicitacoesweb_aspx
     End Function
 
     <DebuggerNonUserCode()> _
-    Public Overridable Function BeginProcessRequest(ByVal context As System.Web.HttpContext, ByVal cb As System.AsyncCallback, ByVal data As Object) As System.IAsyncResult Implements System.Web.IHttpAsyncHandler.BeginProcessRequest
+    Public Overridable Function BeginProcessRequest(ByVal context As System.Web.HttpContext, ByVal cb As System.AsyncCallback, ByVal data As Object) As System.IAsyncResult
         Return Me.AspCompatBeginProcessRequest(context, cb, data)
     End Function
 
     <DebuggerNonUserCode()> _
-    Public Overridable Sub EndProcessRequest(ByVal ar As System.IAsyncResult) Implements System.Web.IHttpAsyncHandler.EndProcessRequest
+    Public Overridable Sub EndProcessRequest(ByVal ar As System.IAsyncResult)
         Me.AspCompatEndProcessRequest(ar)
     End Sub
 

@@ -21,7 +21,6 @@ Public Class paginas_pgerro_aspx
         ' The shared fields are filled only on the first construction; later instances reuse the
         ' same string resource and dependency list.
         If Not __initialized Then
-            __stringResource = Me.ReadStringResource()
             ' The bound 5 gives six slots (0 to 5), one per file below, so adding a file means
             ' raising the bound.
             Dim dependencies(5) As String

@@ -17,7 +17,6 @@ Namespace ASP
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgSobreAviso.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencias As String() = New String(7) {}
                 dependencias(0) = "~/Paginas/pgSobreAviso.aspx"
                 dependencias(1) = "~/Paginas/MasterPage.master"
@@ -350,10 +349,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             incluir = __BuildControllnkIncluir()
             parser.AddParsedSubObject(incluir)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(41657, 287, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            " & "</div>" & vbCrLf & "                        </div>" & vbCrLf & "                        " & "<div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             alterar = __BuildControllnkAlterar()
             parser.AddParsedSubObject(alterar)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(41944, 263, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            " & "</div>" & vbCrLf & "                        </div>" & vbCrLf & "                        " & "<div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             excluir = __BuildControllnkExcluir()
             parser.AddParsedSubObject(excluir)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                    "))
@@ -1001,10 +1000,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & vbCrLf & "                    <div style=""height:80px;"">" & vbCrLf & "                        "))
             obs = __BuildControltxtObs()
             parser.AddParsedSubObject(obs)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(42207, 287, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & vbCrLf & "                    <div style=""width:100%; height:30px;"">" & vbCrLf & "                        " & "<div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             cancelar = __BuildControllnkCancelar()
             parser.AddParsedSubObject(cancelar)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(42494, 278, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            " & "</div>" & vbCrLf & "                        </div>" & vbCrLf & "                        " & "<div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             concluir = __BuildControllnkConcluir()
             parser.AddParsedSubObject(concluir)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & vbCrLf & "                    "))
@@ -1210,7 +1209,7 @@ Namespace ASP
             Dim voltar As LinkButton
             Dim painelAviso, painelGrade As UpdatePanel
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(42772, 495, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <div id=""divCarregando"" style=""display:none; position:fixed; top:0px; left:0px; width:100%; height:100%; background-color:#FFFFFF; z-index:100;"">" & vbCrLf & "        <div style=""margin:200px auto; width:200px;"">" & vbCrLf & "            <div style=""text-align:center;"">" & vbCrLf & "                "))
             carregando = __BuildControllblCarregando()
             parser.AddParsedSubObject(carregando)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            </div>" & vbCrLf & "        </div>" & vbCrLf & "    </div>" & vbCrLf & vbCrLf & "    <div id=""pagina"" style=""background-color:#FFFFFF; padding:10px 10px 0px 10px;"">" & vbCrLf & "        <div id=""titulo"" style=""height:40px; margin:0px auto 0px 0px; overflow:hidden; width:100%;"">" & vbCrLf & "            "))
@@ -1243,7 +1242,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "        "))
             painelCalendario = __BuildControlupdCalendario()
             parser.AddParsedSubObject(painelCalendario)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(43267, 1069, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    </div>" & vbCrLf & vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        function desabilitaTudo() { document.getElementById(""divCarregando"").style.display = ""block""; }" & vbCrLf & "        function habilitaTudo() { document.getElementById(""divCarregando"").style.display = ""none""; }" & vbCrLf & "    </script>" & vbCrLf))
         End Sub
 
         <DebuggerNonUserCode()>

@@ -10,7 +10,8 @@ Namespace ASP
 <Global.System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class paginas_pgsolicitacoesfuncionario_aspx
     Inherits Global.Paginas_pgSolicitacoesFuncionario
-    Implements System.Web.IHttpAsyncHandler
+    ' Served as a synchronous handler (Mono has no AspCompat request mode), with the session the page uses.
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
 
@@ -24,7 +25,6 @@ Public Class paginas_pgsolicitacoesfuncionario_aspx
         Dim dependencies() As String
         Me.AppRelativeVirtualPath = "~/Paginas/pgSolicitacoesFuncionario.aspx"
         If (paginas_pgsolicitacoesfuncionario_aspx.__initialized = False) Then
-            paginas_pgsolicitacoesfuncionario_aspx.__stringResource = Me.ReadStringResource()
             dependencies = New String(7) {}
             dependencies(0) = "~/Paginas/pgSolicitacoesFuncionario.aspx"
             dependencies(1) = "~/Paginas/MasterPage.master"
@@ -1518,12 +1518,12 @@ Public Class paginas_pgsolicitacoesfuncionario_aspx
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Public Overridable Function BeginProcessRequest(ByVal context As System.Web.HttpContext, ByVal cb As System.AsyncCallback, ByVal data As Object) As System.IAsyncResult Implements System.Web.IHttpAsyncHandler.BeginProcessRequest
+    Public Overridable Function BeginProcessRequest(ByVal context As System.Web.HttpContext, ByVal cb As System.AsyncCallback, ByVal data As Object) As System.IAsyncResult
         Return Me.AspCompatBeginProcessRequest(context, cb, data)
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Public Overridable Sub EndProcessRequest(ByVal ar As System.IAsyncResult) Implements System.Web.IHttpAsyncHandler.EndProcessRequest
+    Public Overridable Sub EndProcessRequest(ByVal ar As System.IAsyncResult)
         Me.AspCompatEndProcessRequest(ar)
     End Sub
 

@@ -1,0 +1,2 @@
+// Shared page script. The pages' on-submit checks read this flag; their buttons set it.
+var atualizou = false;
