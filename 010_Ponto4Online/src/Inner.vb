@@ -474,7 +474,7 @@ Class Inner
                                     Dim strLCD As String = ""
                                     Dim saidaEscrita As Boolean = False
                                     ' Checked in this order: origin 5, origin 7, Complemento
-                                    ' 65, '#', then an empty card. Each of these only shows a
+                                    ' 65 with no number, '#', then an empty card. Each of these only shows a
                                     ' message with a long beep at the end of the block; no
                                     ' RegistroOn is raised.
                                     If Origem = 5 Then
@@ -483,7 +483,7 @@ Class Inner
                                     ElseIf Origem = 7 Then
                                         strLCD = " ** LIBERADO **     Saida OK    "
                                         saidaEscrita = True
-                                    ElseIf Complemento = 65 Then  ' funcao
+                                    ElseIf Complemento = 65 AndAlso strCartao.ToString = "" Then  ' funcao
                                         strLCD = "Informe o numero    da funcao   "
                                         saidaEscrita = True
                                     ElseIf Complemento = 35 Then  '#

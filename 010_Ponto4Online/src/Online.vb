@@ -617,7 +617,7 @@ Public Class Online
                 Else
                     Funcao += 1
                 End If
-                Dim resposta = ProcessaAcesso(Cracha, Tipo = Inner.TipoRegistroOnline.Saida, Master, Codigo, Funcao, Teclado, Now.Date)
+                Dim resposta = ProcessaAcesso(Cracha, Tipo = Inner.TipoRegistroOnline.Saida, Master, Codigo, Funcao, Teclado, Now)
                 oInner.Responder(Codigo, resposta.Mensagem, Tipo = Inner.TipoRegistroOnline.Saida, resposta.Negado, Funcao <> 0)
                 log_comu.SalvarLinha(1, Integer.Parse(Codigo).ToString("000") & " " & resposta.Mensagem)
             End If

@@ -37,7 +37,7 @@ Public Class Servico
         File.WriteAllText(Pasta & "Prisma/00002.cfg", "IPEquipamento=127.0.0.1" & vbCrLf & "PortaTCP=" & PortaRelogio & vbCrLf & _
                           "DesativarICMP=1" & vbCrLf & "UltimoNSR=0" & vbCrLf & "TipoComunicacao=2" & vbCrLf & "EventosON=1" & vbCrLf)
         Executa(File.ReadAllText(Path.Combine(raiz, "db", "schema.sql")) & _
-                "insert into configs values ('IPServidorManual', '127.0.0.1');" & _
+                "insert into configs values ('IPServidorManual', '127.0.0.1'), ('OnlineUsarDataEquip', 'TRUE');" & _
                 "insert into funcionarios (id, nome, n_identificador, n_pis) values (1, 'Ana', '1234567890123456', '012345678901');" & _
                 "insert into equipamentos (id, codigo, tipo, tipo_com, porta_com) values (1, '1', 0, 2, 0), (2, '2', 20, 2, 0);")
         Online = New Online(Pasta)
@@ -101,6 +101,9 @@ Public Class DispositivosTests
     <Fact>
     Public Sub InnerLeituraOnlineRecebeRespostaEViraBatida()
         Espera(Function() Terminal.Contains("EnviarFormasEntradasOnLine"), "Inner online")
+        ' Function 7 keyed, then the badge.
+        File.AppendAllText(s.Pasta & "EasyInner/inner001.on", "1 65 7" & vbLf)
+        Espera(Function() Terminal.Contains("[   Funcao  07    Identifique-se ]"), "função pedida")
         Dim agora = Now
         File.AppendAllText(s.Pasta & "EasyInner/inner001.on", "1 1 1234567890123456" & vbLf)
         Espera(Function() Terminal.Contains("LiberarCatracaEntrada" & vbLf & "EnviarMensagemTemporariaOnLine 0 [Ana             Entrada "), "resposta no terminal")
