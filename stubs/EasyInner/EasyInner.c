@@ -1,8 +1,8 @@
 /*
  * Stands in for EasyInner.dll, the native library of the Topdata Inner terminals, with only the calls that
  * 010_Ponto4Online/src/Inner.vb makes. It behaves as terminals that answer on an open port; the terminal
- * numbered N is driven through plain files in the folder $EASYINNER_DIR (default: "EasyInner" under the
- * current folder), NNN being N with three digits:
+ * numbered N is driven through plain files in the folder $EASYINNER_DIR (default: the folder "EasyInner" beside
+ * this library, i.e. in the install folder), NNN being N with three digits:
  *   innerNNN.on    readings waiting on the terminal, one a line: "origem complemento cartao"
  *                  (ReceberDadosOnLine takes the first line)
  *   innerNNN.off   records stored offline, one a line: "tipo dd mm yy HH MM cartao" (ColetarBilhete takes the first)
@@ -10,11 +10,14 @@
  *   innerNNN.log   what the terminal received: settings sent, messages shown, beeps, relays, turnstile releases
  * Every call returns 0 on success, as the callers expect.
  */
+#define _GNU_SOURCE
+#include <dlfcn.h>
 #include <stdarg.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <time.h>
+#include <sys/stat.h>
 #include <unistd.h>
 
 #define OK 0
@@ -40,8 +43,20 @@ static struct {
 
 static void arquivo(char *dest, size_t n, int inner, const char *ext)
 {
+    static char junto[1024];
     const char *dir = getenv("EASYINNER_DIR");
-    snprintf(dest, n, "%s/inner%03d.%s", dir && *dir ? dir : "EasyInner", inner, ext);
+    Dl_info info;
+    char *barra;
+    if (!(dir && *dir)) {
+        if (!*junto && dladdr((void *)arquivo, &info) && info.dli_fname) {
+            snprintf(junto, sizeof junto - 10, "%s", info.dli_fname);
+            barra = strrchr(junto, '/');
+            strcpy(barra ? barra + 1 : junto, "EasyInner");
+        }
+        dir = junto;
+    }
+    mkdir(dir, 0777);
+    snprintf(dest, n, "%s/inner%03d.%s", dir, inner, ext);
 }
 
 static void registra(int inner, const char *fmt, ...)
