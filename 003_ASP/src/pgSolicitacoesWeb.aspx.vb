@@ -150,6 +150,12 @@ Public Class Paginas_pgSolicitacoesWeb
         End If
     End Sub
 
+    ' The request object outlives the page in session: the page lets go of its events when it ends, so that
+    ' the next request's handlers are the only ones the object calls.
+    Protected Sub Page_Unload(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Unload
+        objSOLICITACOES = Nothing
+    End Sub
+
     Private Function PegaObjP4() As clsP4_PRINCIPAL
         Dim Obj As New clsP4_PRINCIPAL
         Obj.CaminhoAplicacao = Server.MapPath("..\")
@@ -543,7 +549,7 @@ Public Class Paginas_pgSolicitacoesWeb
             If status = "0" Then
                 objSOLICITACOES = CType(Session(SESSAO_OBJ_SOL_WEB), clsSOLICITACOES_WEB)
                 Dim p4 As clsP4_PRINCIPAL = PegaObjP4()
-                Dim cores() As Integer = objSOLICITACOES.RetornaCorBatidas(e.Row.RowIndex, Nothing)
+                Dim cores() As Integer = objSOLICITACOES.RetornaCorBatidas(grvGrade.PageIndex * grvGrade.PageSize + e.Row.RowIndex, Nothing)
                 ' Punch columns start at cell 5, so x from 0 to 9 covers cells 5 to 14. Only the
                 ' first six are recorded for printing.
                 For x As Integer = 0 To 9
@@ -563,11 +569,11 @@ Public Class Paginas_pgSolicitacoesWeb
 
                     If cores(x) <> 0 Then
                         If x < 6 Then
-                            matriz_cor(e.Row.RowIndex, x) = True
+                            matriz_cor(grvGrade.PageIndex * grvGrade.PageSize + e.Row.RowIndex, x) = True
                         End If
                     Else
                         If x < 6 Then
-                            matriz_cor(e.Row.RowIndex, x) = False
+                            matriz_cor(grvGrade.PageIndex * grvGrade.PageSize + e.Row.RowIndex, x) = False
                         End If
                     End If
                 Next

@@ -18,7 +18,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgFonteDadosEditar.aspx"
             If Not paginas_pgfontedadoseditar_aspx.__initialized Then
-                paginas_pgfontedadoseditar_aspx.__stringResource = Me.ReadStringResource()
                 Dim dependencies(5) As String
                 dependencies(0) = "~/Paginas/pgFonteDadosEditar.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"

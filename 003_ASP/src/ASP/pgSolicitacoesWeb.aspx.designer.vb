@@ -22,7 +22,6 @@ Public Class paginas_pgsolicitacoesweb_aspx
         MyBase.New()
         Me.AppRelativeVirtualPath = "~/Paginas/pgSolicitacoesWeb.aspx"
         If Not __initialized Then
-            __stringResource = Me.ReadStringResource()
             Dim dependencies() As String = New String(5) {}
             dependencies(0) = "~/Paginas/pgSolicitacoesWeb.aspx"
             dependencies(1) = "~/Paginas/MasterPage.master"

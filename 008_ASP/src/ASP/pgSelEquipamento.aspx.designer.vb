@@ -16,7 +16,6 @@ Namespace ASP
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgSelEquipamento.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies(5) As String
                 dependencies(0) = "~/Paginas/pgSelEquipamento.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"
