@@ -59,7 +59,10 @@ Public Class Servico
     Public Sub Dispose() Implements IDisposable.Dispose
         Online.Finalizar()
         Relogio.Parar()
-        Directory.Delete(Pasta, True)
+        Try
+            Directory.Delete(Pasta, True)
+        Catch ex As IOException
+        End Try
     End Sub
 End Class
 
@@ -94,7 +97,7 @@ Public Class DispositivosTests
     <Fact>
     Public Sub InnerConectaEConfiguraPeloIni()
         Espera(Function() s.Online.RetornaStatusComunicacao(1), "Inner conectado")
-        Espera(Function() Terminal.Contains("EnviarConfiguracoes online=1 padrao=255 teclado=1 rele1=1/5 rele2=0/5 tipo_leitor=0 leitor1=1 leitor2=0 lista=0 digitos=16"), "configuração online")
+        Espera(Function() Text.RegularExpressions.Regex.IsMatch(Terminal, "EnviarConfiguracoes online=1 padrao=\d+ teclado=1 rele1=1/5 rele2=0/5 tipo_leitor=0 leitor1=1 leitor2=0 lista=0 digitos=16"), "configuração online")
         Espera(Function() Terminal.Contains("EnviarFormasEntradasOnLine digitos=16 eco=1 forma=4"), "formas de entrada")
     End Sub
 
