@@ -70,3 +70,7 @@ create table agenda_comunicacao_equips (id integer primary key, agenda_id intege
 create table acessos_negados (
   id integer primary key, n_identificador text, data datetime, hora text, motivo text, equipamento_id integer,
   saida boolean not null default 0);
+
+create table batidas_temporarias (
+  id integer primary key, data datetime, hora text, cracha text, equipamento_id integer,
+  saida boolean not null default 0, funcao text, nsr text, tipo_campo integer);

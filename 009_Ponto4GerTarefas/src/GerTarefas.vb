@@ -133,6 +133,7 @@ Public Class GerTarefas
         fechando = False
 
         objP4_PRINCIPAL = New clsP4_PRINCIPAL
+        objIMP_FUN = New clsIMP_FUNCIONARIOS
         objP4_PRINCIPAL.CaminhoAplicacao = My.Application.Info.DirectoryPath & "\"
 
         objDADOS = New Dados(objP4_PRINCIPAL.CaminhoAplicacao)
@@ -488,7 +489,7 @@ Public Class GerTarefas
 
                     'verifica se não foi iniciado hoje
                     If Not IsDBNull(tbl.Rows(i).Item("ultima_execucao")) Then
-                        bool_inicio = (bool_inicio And (CDate(tbl.Rows(i).Item("ultima_execucao")) <> Now.Date))
+                        bool_inicio = (bool_inicio And (CDate(tbl.Rows(i).Item("ultima_execucao")).Date <> Now.Date))
                     End If
 
                     If bool_inicio Then
@@ -938,9 +939,13 @@ Public Class GerTarefas
 
                 ' If the failure comes before any row is read, aviso_tarefa still holds its
                 ' default: ID 0 and Tipo Comunicacao. Otherwise it belongs to the row being
-                ' processed. The remaining rows are not handled in this pass.
+                ' processed. The remaining rows are not handled in this pass. When the database
+                ' itself failed, this write fails too and is left to the reconnect.
                 aviso_tarefa.ResultadoExecucao = tradutor.TraduzPalavra("Houve um erro inesperado", False, False) & ": " & ex.Message
-                Call GravarResultadoTarefa(aviso_tarefa)
+                Try
+                    Call GravarResultadoTarefa(aviso_tarefa)
+                Catch
+                End Try
 
                 Call AguardaRetornoBancoDeDados()
 
@@ -1162,11 +1167,9 @@ Public Class GerTarefas
 
                         Call GravaLogTarefas(tradutor.TraduzPalavra("Fim da tarefa", False, False))
 
-                    End If
+                        Call GravarResultadoTarefa(aviso_tarefa)
 
-                    ' Runs for every loaded row, due or not, so a row that is not due this pass
-                    ' gets "OK" written again.
-                    Call GravarResultadoTarefa(aviso_tarefa)
+                    End If
 
                 Next
 
@@ -1189,9 +1192,13 @@ Public Class GerTarefas
 
             Catch ex As Exception
                 ' Same as in GerenciadorTarefas: before any row is read, this writes to ID 0 of
-                ' the communication results.
+                ' the communication results. When the database itself failed, this write fails too
+                ' and is left to the reconnect.
                 aviso_tarefa.ResultadoExecucao = tradutor.TraduzPalavra("Houve um erro inesperado", False, False) & ": " & ex.Message
-                Call GravarResultadoTarefa(aviso_tarefa)
+                Try
+                    Call GravarResultadoTarefa(aviso_tarefa)
+                Catch
+                End Try
 
                 Call GravaErro(ex)
 
@@ -1243,7 +1250,10 @@ Public Class GerTarefas
     Public Sub AguardaRetornoBancoDeDados()
         ' Returns at once while a reconnect is under way, so several failing workers lead to a
         ' single reconnect.
-        If aguardando_banco_de_dados Then Exit Sub
+        SyncLock Me
+            If aguardando_banco_de_dados Then Exit Sub
+            aguardando_banco_de_dados = True
+        End SyncLock
         ' The reconnect runs on its own thread because PararServico joins the worker threads, and
         ' the callers of this method are those same workers. Running it inline would make a thread
         ' wait for itself.

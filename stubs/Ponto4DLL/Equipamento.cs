@@ -39,7 +39,7 @@ namespace Ponto4DLL
         public bool MostraCadastroPerifericosPessoa() { return false; }
         public bool TemBarrasEspecial() { return false; }
         public bool TemVerificacaoStatusBobina() { return false; }
-        public void InformaModelo(short CodModelo) { }
+        public void InformaModelo(short CodModelo) { Modelo = CodModelo; }
         public void InformaVersao(short versao) { }
         public void InformaComunicacao(short Comunicacao) { }
         public void CriaArquivoEquipSai(ref string xDIRETORIO) { }

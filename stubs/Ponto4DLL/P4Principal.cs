@@ -9,9 +9,28 @@ namespace Ponto4DLL
         // The folder of psec.dat that the other classes of the DLL work on.
         internal static string Caminho;
 
-        public bool Inicializar(ref bool UsaComunicacaoOnline) { Caminho = CaminhoAplicacao; return true; }
+        // True when psec.dat of the folder answers.
+        public bool Inicializar(ref bool UsaComunicacaoOnline)
+        {
+            Caminho = CaminhoAplicacao;
+            try { new RegsOffline.Banco().Consulta("select count(*) from configs"); return true; }
+            catch (Exception) { return false; }
+        }
         public void Finalizar() { }
-        public string ImportaBatidasIntegracao() { return ""; }
+        // Imports the punches kept in batidas_temporarias; "" when done, else the error.
+        public string ImportaBatidasIntegracao()
+        {
+            try
+            {
+                RegsOffline regs = new RegsOffline();
+                bool online = false;
+                regs.LerArquivoBatidasTemporarias();
+                regs.ImportaBatidas(ref online);
+                if (regs.TotalRejeitados() > 0) regs.SalvarRejeitados(true, "", null);
+                return "";
+            }
+            catch (Exception ex) { return ex.Message; }
+        }
         // "" when psec.dat answers again, else the error.
         public string ReconectarBancoDeDados()
         {
@@ -56,7 +75,17 @@ namespace Ponto4DLL
                 }
             }
         }
-        public string DLLExecutaBackup(ref string caminho, ref DateTime PeriodoINI, ref DateTime PeriodoFim) { return ""; }
+        // Copies psec.dat to the file given; "" when done, else the error.
+        public string DLLExecutaBackup(ref string caminho, ref DateTime PeriodoINI, ref DateTime PeriodoFim)
+        {
+            try
+            {
+                string origem = new RegsOffline.Banco().Arquivo;
+                System.IO.File.Copy(origem, caminho.Replace('\\', System.IO.Path.DirectorySeparatorChar), true);
+                return "";
+            }
+            catch (Exception ex) { return ex.Message; }
+        }
         public string CaminhoAplicacao { get; set; }
     }
 }
