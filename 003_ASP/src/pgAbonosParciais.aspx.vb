@@ -130,7 +130,7 @@ Partial Class Paginas_pgAbonosParciais
 
         'Verifica se o funcionário pode lançar ajuste sem aprovação
         Dim auto As Boolean = False
-        Using dt As DataTable = bd2.RetornaTabela("select web_auto_aceitar from funcionarios where id = " & Session("UsuarioID"))
+        Using dt As DataTable = bd2.RetornaTabela("select web_auto_aceitar from funcionarios where id = " & idFunc)
             If dt.Rows.Count > 0 Then
                 auto = CBool(dt.Rows(0).Item("web_auto_aceitar"))
             End If
@@ -166,7 +166,7 @@ Partial Class Paginas_pgAbonosParciais
                 dba.Insere_Campo("tipo", 2, Secullum.DBA.TiposCampos.Int)
             End If
             dba.Insere_Campo("data_solicitacao", Now, Secullum.DBA.TiposCampos.Data)
-            dba.Insere_Campo("solicitante_id", idFunc, Secullum.DBA.TiposCampos.Int)
+            dba.Insere_Campo("solicitante_id", Session("UsuarioID"), Secullum.DBA.TiposCampos.Int)
 
             'Verifica se a justificativa ja existe
             gerais.TestaJustificativa(txtJustificativa.Text)

@@ -125,7 +125,7 @@ public class Gerais
     //********************************************************************************* 
     public static void CorrigeData(ref TextBox txt)
     {
-        if (txt.Text.Substring(6, 2) == "00" & Information.IsNumeric(txt.Text.Substring(8, 2)) && Information.IsDate(txt.Text.Substring(0, 6) + txt.Text.Substring(8, 2)))
+        if (txt.Text.Length >= 10 && txt.Text.Substring(6, 2) == "00" & Information.IsNumeric(txt.Text.Substring(8, 2)) && Information.IsDate(txt.Text.Substring(0, 6) + txt.Text.Substring(8, 2)))
         {
             DateTime data = Convert.ToDateTime(txt.Text.Substring(0, 6) + txt.Text.Substring(8, 2));
             txt.Text = data.ToString("dd/MM/yyyy");

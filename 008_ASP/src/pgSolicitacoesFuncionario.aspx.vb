@@ -106,13 +106,14 @@ Partial Class Paginas_pgSolicitacoesFuncionario
 
         If Page.IsPostBack = False Then
 
-            ' Columns 0 and 10 to 13 are shown only when this session flag is set.
+            ' Column 0 and the Entrada/Saída 4 and 5 columns (8 to 11) are shown only when this
+            ' session flag is set.
             If Not Session("EspecialPontoDezBatidas") Then
                 grvGrade.Columns(0).Visible = False
+                grvGrade.Columns(8).Visible = False
+                grvGrade.Columns(9).Visible = False
                 grvGrade.Columns(10).Visible = False
                 grvGrade.Columns(11).Visible = False
-                grvGrade.Columns(12).Visible = False
-                grvGrade.Columns(13).Visible = False
             End If
 
             EncheCombos()
@@ -248,7 +249,9 @@ Partial Class Paginas_pgSolicitacoesFuncionario
         ' Type 0 highlights the changed punch cells by background colour. Every other type colours
         ' the label text across the row instead.
         If TipoAcao = "0" Then 'acao tipo 0
-            Dim RetornoCores() As Integer = RetornaCoresBatidas(e.Row.RowIndex)
+            ' The row's index in dtDADOS: RowIndex restarts at 0 on each page of the grid.
+            Dim linha As Integer = grvGrade.PageIndex * grvGrade.PageSize + e.Row.RowIndex
+            Dim RetornoCores() As Integer = RetornaCoresBatidas(linha)
             Dim CorString As String
             For i As Integer = 0 To 9
                 CorString = Hex(RetornoCores(i))
@@ -268,11 +271,11 @@ Partial Class Paginas_pgSolicitacoesFuncionario
                     If i < 5 Then
                         ' Only the first five punch columns are kept in the matrix stored in
                         ' Session.
-                        matriz_cor(e.Row.RowIndex, i) = True
+                        matriz_cor(linha, i) = True
                     End If
                 Else
                     If i < 5 Then
-                        matriz_cor(e.Row.RowIndex, i) = False
+                        matriz_cor(linha, i) = False
                     End If
                 End If
             Next

@@ -14,7 +14,6 @@ Namespace ASP
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgSenha.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies As String() = New String(5) {}
                 dependencies(0) = "~/Paginas/pgSenha.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"
@@ -229,10 +228,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
             confirmarSenhaTexto = __BuildControltxtConfirmarSenha()
             parser.AddParsedSubObject(confirmarSenhaTexto)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1544, 299, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & vbCrLf & "                    <div style=""width:100%; margin-top:10px; height:40px;"">" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             salvar = __BuildControllnkSalvar()
             parser.AddParsedSubObject(salvar)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1843, 285, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; margin-left:7px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             voltar = __BuildControllnkVoltar()
             parser.AddParsedSubObject(voltar)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "        "))

@@ -20,7 +20,6 @@ Namespace ASP
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgJustificativas.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies As String() = New String(7) {}
                 dependencies(0) = "~/Paginas/pgJustificativas.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"
@@ -48,7 +47,7 @@ Namespace ASP
         End Sub
 
         Private Sub __RenderContentHead(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 38643, 374, True)
+            __w.Write(vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        function abreSelecaoJustificativa() {" & vbCrLf & "            window.open('pgSelecionarJustificativa.aspx', 'justificativa', 'width=350,height=450');" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        function retornaJustificativa(result) {" & vbCrLf & "            if (result) {" & vbCrLf & "                document.getElementById(""")
             __w.Write(txtJustificativa.ClientID)
             __w.Write(""").value = result.substr(0, 7);" & vbCrLf & "            }" & vbCrLf & "        }" & vbCrLf & vbCrLf & "    </script>" & vbCrLf)
         End Sub
@@ -473,10 +472,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            " & vbCrLf & "                    "))
             Dim painelObservacao As UpdatePanel = __BuildControlupdObservacao()
             parser.AddParsedSubObject(painelObservacao)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(39017, 271, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "                    <div style=""width:100%; margin-top:10px; height:40px;"">" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             Dim salvar As LinkButton = __BuildControllnkSalvar()
             parser.AddParsedSubObject(salvar)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(39288, 285, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; margin-left:7px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
             Dim voltar As LinkButton = __BuildControllnkVoltar()
             parser.AddParsedSubObject(voltar)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "        "))

@@ -16,7 +16,6 @@ Namespace ASP
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgPeriodoEncerrado.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies As String() = New String(7) {}
                 dependencies(0) = "~/Paginas/pgPeriodoEncerrado.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"
@@ -322,10 +321,10 @@ Namespace ASP
             Dim salvar As System.Web.UI.WebControls.LinkButton
             Dim voltar As System.Web.UI.WebControls.LinkButton
             Dim parser As System.Web.UI.IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(39573, 410, True))
+            parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "<div id=""carregando"" style=""display:none; position:absolute; top:0px; left:0px; width:100%; height:100%; z-index:10;"">" & vbCrLf & "    <div style=""margin:150px auto 0px auto; width:200px; text-align:center;"">" & vbCrLf & "        "))
             carregando = __BuildControllblCarregando()
             parser.AddParsedSubObject(carregando)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(39983, 1413, True))
+            parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    </div>" & vbCrLf & "</div>" & vbCrLf & vbCrLf & "<script type=""text/javascript"">" & vbCrLf & "    function salvar_click() {" & vbCrLf & "        document.getElementById('carregando').style.display = '';" & vbCrLf & "    }" & vbCrLf & vbCrLf & "    function fecha_carregando() {" & vbCrLf & "        document.getElementById('carregando').style.display = 'none';" & vbCrLf & "    }" & vbCrLf & "</script>" & vbCrLf & vbCrLf & "<div id=""pagina"" style=""background-color:#FFFFFF; padding:10px 10px 0px 10px;"">" & vbCrLf & "    <div id=""titulo"" style=""height:40px; margin:0px auto 0px 0px; overflow:hidden; width:100%;"">" & vbCrLf & "        "))
             titulo = __BuildControllblTitulo()
             parser.AddParsedSubObject(titulo)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    </div>" & vbCrLf & "        " & vbCrLf & "    <div id=""resposta"" style=""width:95%; text-align:left; height:auto; text-align: center;"">" & vbCrLf & "        "))
@@ -340,7 +339,7 @@ Namespace ASP
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & vbCrLf & "        <div style=""margin-top: 10px"">" & vbCrLf & "            "))
             todos = __BuildControlchkTODOS()
             parser.AddParsedSubObject(todos)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(41396, 261, True))
+            parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "            <br />" & vbCrLf & "            <br />" & vbCrLf & "            <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left; margin-bottom: 10px;"">" & vbCrLf & "                <div class=""PaginasPanelBotao"">" & vbCrLf & "                    "))
             salvar = __BuildControllnkSalvar()
             parser.AddParsedSubObject(salvar)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "            <div class=""PaginasPanelBotaoBorda"" style=""width:75px; margin-left:7px; float:left; margin-bottom: 10px;"">" & vbCrLf & "                <div class=""PaginasPanelBotao"">" & vbCrLf & "                    "))
