@@ -7,6 +7,8 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class paginas_pgselecionarjustificativa_aspx
     Inherits Paginas_pgSelecionarJustificativa
+    ' The page reads PermissaoNovasJust from the session.
+    Implements System.Web.SessionState.IRequiresSessionState
 
     ''' <summary>
     ''' These shared fields are filled once, by the first instance, and every later request reuses
@@ -20,9 +22,6 @@ Public Class paginas_pgselecionarjustificativa_aspx
     Public Sub New()
         Me.AppRelativeVirtualPath = "~/Paginas/pgSelecionarJustificativa.aspx"
         If Not __initialized Then
-            ' This resource must be read before FrameworkInitialize calls
-            ' SetStringResourcePointer, because the head literal is cut from it.
-            __stringResource = Me.ReadStringResource()
             Dim dependencies As String() = New String(1) {}
             dependencies(0) = "~/Paginas/pgSelecionarJustificativa.aspx"
             dependencies(1) = "~/Paginas/pgSelecionarJustificativa.aspx.vb"
@@ -59,9 +58,7 @@ Public Class paginas_pgselecionarjustificativa_aspx
         Dim title As System.Web.UI.HtmlControls.HtmlTitle = __BuildControl__control3()
         Dim parser As System.Web.UI.IParserAccessor = head
         parser.AddParsedSubObject(title)
-        ' The head markup comes from the string resource at offset 0, length 1387. These numbers
-        ' must match the resource read in the constructor.
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1387, False))
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        // The list or the new name, as the radio buttons choose." & vbCrLf & "        function pageLoad() {" & vbCrLf & "            var nova = document.getElementById('radInformarNova');" & vbCrLf & "            var txt = document.getElementById('txtJustificativa');" & vbCrLf & "            document.getElementById('radSelecionar').onclick = pageLoad;" & vbCrLf & "            if (nova) nova.onclick = pageLoad;" & vbCrLf & "            document.getElementById('lstJustificativas').disabled = (nova != null && nova.checked);" & vbCrLf & "            if (txt) txt.disabled = !(nova != null && nova.checked);" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        // Hands the chosen name to the page that opened this window and closes it." & vbCrLf & "        function fecharJanela() {" & vbCrLf & "            var nome = '';" & vbCrLf & "            var nova = document.getElementById('radInformarNova');" & vbCrLf & "            var lst = document.getElementById('lstJustificativas');" & vbCrLf & "            if (nova != null && nova.checked) nome = document.getElementById('txtJustificativa').value;" & vbCrLf & "            else if (lst.selectedIndex >= 0) nome = lst.options[lst.selectedIndex].text;" & vbCrLf & "            if (window.opener && !window.opener.closed && window.opener.retornaJustificativa) window.opener.retornaJustificativa(nome);" & vbCrLf & "            window.close();" & vbCrLf & "        }" & vbCrLf & "    </script>" & vbCrLf))
         Return head
     End Function
 
@@ -279,8 +276,6 @@ Public Class paginas_pgselecionarjustificativa_aspx
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub FrameworkInitialize()
         MyBase.FrameworkInitialize()
-        ' The resource pointer must be set before the tree is built, since the head literal reads
-        ' from it.
         Me.SetStringResourcePointer(__stringResource, 0)
         __BuildControlTree(Me)
         Me.AddWrappedFileDependencies(__fileDependencies)

@@ -11,7 +11,7 @@ Namespace ASP
 <CompilerGlobalScope()>
 Public Class paginas_pgalterarbatidas_aspx
     Inherits Global.Paginas_pgAlterarBatidas
-    Implements System.Web.IHttpAsyncHandler
+    ' Served as a synchronous handler: Mono has no AspCompat (STA) request mode.
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -22,7 +22,6 @@ Public Class paginas_pgalterarbatidas_aspx
         MyBase.New()
         Me.AppRelativeVirtualPath = "~/Paginas/pgAlterarBatidas.aspx"
         If Not __initialized Then
-            __stringResource = Me.ReadStringResource()
             Dim dependencies(7) As String
             dependencies(0) = "~/Paginas/pgAlterarBatidas.aspx"
             dependencies(1) = "~/Paginas/MasterPage.master"
@@ -51,7 +50,7 @@ Public Class paginas_pgalterarbatidas_aspx
     End Sub
 
     Private Sub __RenderContentHead(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-        Me.WriteUTF8ResourceString(__w, 0, 1220, True)
+        __w.Write(vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        var numeroJustificativa = 0;" & vbCrLf & vbCrLf & "        function abreSelecaoJustificativa(obj, numero) {" & vbCrLf & "            if (obj.disabled) return false;" & vbCrLf & "            numeroJustificativa = numero;" & vbCrLf & "            window.open('pgSelecionarJustificativa.aspx', 'justificativa', 'width=350,height=450');" & vbCrLf & "            return false;" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        function retornaJustificativa(result) {" & vbCrLf & "            var numero = numeroJustificativa;" & vbCrLf & "            var tam = 7;" & vbCrLf & "            if (result) {" & vbCrLf & "                if (numero == 1) {" & vbCrLf & "                    document.getElementById(""")
         __w.Write(txtEntrada1.ClientID)
         __w.Write(""").value = result.substr(0, tam);" & vbCrLf & "                    document.getElementById(""")
         __w.Write(txtSaida1.ClientID)
@@ -75,7 +74,7 @@ Public Class paginas_pgalterarbatidas_aspx
         __w.Write(txtObservacao.ClientID)
         __w.Write("').value.length > 200 )" & vbCrLf & "                {" & vbCrLf & "                    alert('O limite de caracteres do campo observações foi excedido.' + '\n' + 'Tamanho Máximo: 200' + '\n' + 'Caracteres usados: ' +  document.getElementById('")
         __w.Write(txtObservacao.ClientID)
-        Me.WriteUTF8ResourceString(__w, 1220, 778, True)
+        __w.Write("').value.length);" & vbCrLf & "                    return false;" & vbCrLf & "                }" & vbCrLf & "            return true;" & vbCrLf & "        }" & vbCrLf & "    </script>" & vbCrLf)
     End Sub
 
     <DebuggerNonUserCode()>
@@ -102,7 +101,7 @@ Public Class paginas_pgalterarbatidas_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control2(ByVal __ctrl As Control)
         Dim parser As IParserAccessor = __ctrl
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1998, 462, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            <div id=""carregando"" style=""display:none;"">" & vbCrLf & "                <div>" & vbCrLf & "                    "))
         parser.AddParsedSubObject(Me.__BuildControllblCarregando())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "        "))
     End Sub
@@ -728,23 +727,23 @@ Public Class paginas_pgalterarbatidas_aspx
         parser.AddParsedSubObject(Me.__BuildControlLabel1())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControltxtEntrada4())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2460, 603, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControllnkJustificativa4())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3063, 333, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                            </div>" & vbCrLf & "                            <div id=""saida4"" style=""width:100%; float:left;"">" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControlLabel2())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControltxtSaida4())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3396, 797, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                            </div>" & vbCrLf & "                            <div id=""entrada5"" style=""width:100%; float:left;"">" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControlLabel3())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControltxtEntrada5())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4193, 603, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControllnkJustificativa5())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4796, 331, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                            </div>" & vbCrLf & "                            <div id=""saida5"" style=""width:100%; float:left;"">" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControlLabel4())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                                <div class=""flutuar"">" & vbCrLf & "                                    "))
         parser.AddParsedSubObject(Me.__BuildControltxtSaida5())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5127, 387, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </div>" & vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div style=""clear:both;""></div>" & vbCrLf & "                    "))
         Return ctrl
     End Function
 
@@ -824,57 +823,57 @@ Public Class paginas_pgalterarbatidas_aspx
         parameterContainer.Controls(3).RenderControl(__w)
         __w.Write(vbCrLf & "                        <div style=""vertical-align: bottom;"">" & vbCrLf & "                            ")
         parameterContainer.Controls(4).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 5514, 336, True)
+        __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                    <div style=""float:left; margin-left:10px;"">" & vbCrLf & "                        ")
         parameterContainer.Controls(5).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 5850, 392, True)
+        __w.Write(vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "                <div id=""batidas"" style=""width:100%; clear:both; padding-top:10px;"">" & vbCrLf & "                    <div style=""width:100%;"">" & vbCrLf & "                        <div id=""entrada1"" style=""width:49%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(6).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(7).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 6242, 378, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(8).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                " & vbCrLf & "                        <div id=""ajuste"" style=""width:49%; float:left;"">" & vbCrLf & "                            ")
         parameterContainer.Controls(9).RenderControl(__w)
         __w.Write(vbCrLf & "                            ")
         parameterContainer.Controls(10).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 6620, 266, True)
+        __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""saida1"" style=""width:49%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(11).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(12).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 6886, 650, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""abono2"" style=""width:49%; float:left;"">" & vbCrLf & "                            ")
         parameterContainer.Controls(13).RenderControl(__w)
         __w.Write(vbCrLf & "                            ")
         parameterContainer.Controls(14).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 7536, 282, True)
+        __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""entrada2"" style=""width:49%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(15).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(16).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 7818, 583, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(17).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                " & vbCrLf & "                        <div id=""abono3"" style=""width:49%; float:left;"">" & vbCrLf & "                            ")
         parameterContainer.Controls(18).RenderControl(__w)
         __w.Write(vbCrLf & "                            ")
         parameterContainer.Controls(19).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 8401, 280, True)
+        __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""saida2"" style=""width:49%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(20).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(21).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 8681, 628, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""abono4"" style=""width:49%; float:left;"">" & vbCrLf & "                            ")
         parameterContainer.Controls(22).RenderControl(__w)
         __w.Write(vbCrLf & "                            ")
         parameterContainer.Controls(23).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 9309, 283, True)
+        __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""entrada3"" style=""width:100%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(24).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(25).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 9592, 565, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(26).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 10157, 317, True)
+        __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div id=""saida3"" style=""width:100%; float:left;"">" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(27).RenderControl(__w)
         __w.Write(vbCrLf & "                            </div>" & vbCrLf & "                            <div class=""flutuar"">" & vbCrLf & "                                ")
         parameterContainer.Controls(28).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 10474, 308, True)
+        __w.Write(vbCrLf & "                            </div>")
         If CBool(Me.Session("EspecialPontoDezBatidas")) Then
-            Me.WriteUTF8ResourceString(__w, 10782, 263, True)
+            __w.Write(vbCrLf & "                        <div style=""clear:both;""></div>")
         End If
         __w.Write(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                    ")
         parameterContainer.Controls(29).RenderControl(__w)
@@ -948,9 +947,9 @@ Public Class paginas_pgalterarbatidas_aspx
         parser.AddParsedSubObject(Me.__BuildControlcabecalho())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "                "))
         parser.AddParsedSubObject(Me.__BuildControlupdCalendario())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(11045, 272, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "                    <div style=""width:100%; margin-top:10px; height:40px; clear:both;"">" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
         parser.AddParsedSubObject(Me.__BuildControllnkSalvar())
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(11317, 275, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        </div>" & vbCrLf & "                        <div class=""PaginasPanelBotaoBorda"" style=""width:75px; margin-left:7px; float:left;"">" & vbCrLf & "                            <div class=""PaginasPanelBotao"">" & vbCrLf & "                                "))
         parser.AddParsedSubObject(Me.__BuildControllnkVoltar())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "            </div>    " & vbCrLf & "        "))
     End Sub
@@ -1028,7 +1027,7 @@ Public Class paginas_pgalterarbatidas_aspx
         __w.Write(txtEntrada5.ClientID)
         __w.Write("""" & vbCrLf & "       arr[9] = """)
         __w.Write(txtSaida5.ClientID)
-        __w.Write("""" & vbCrLf & "       " & vbCrLf & "       bloq();" & vbCrLf & "       " & vbCrLf & "       function bloq() { " & vbCrLf & "          // Marcos 29/07 - bloqueia Justif." & vbCrLf & "           if (perm = 'False') { " & vbCrLf & "               " & vbCrLf & "              document.getElementById('")
+        __w.Write("""" & vbCrLf & "       " & vbCrLf & "       bloq();" & vbCrLf & "       " & vbCrLf & "       function bloq() { " & vbCrLf & "          // Marcos 29/07 - bloqueia Justif." & vbCrLf & "           if (perm == 'False') { " & vbCrLf & "               " & vbCrLf & "              document.getElementById('")
         __w.Write(lnkJustificativa1.ClientID)
         __w.Write("').disabled = false;" & vbCrLf & "              document.getElementById('")
         __w.Write(lnkJustificativa2.ClientID)
@@ -1048,7 +1047,7 @@ Public Class paginas_pgalterarbatidas_aspx
         __w.Write(lnkJustificativa4.ClientID)
         __w.Write("').style.color = ""Blue"";" & vbCrLf & "              document.getElementById('")
         __w.Write(lnkJustificativa5.ClientID)
-        Me.WriteUTF8ResourceString(__w, 11592, 611, True)
+        __w.Write("').style.color = ""Blue"";" & vbCrLf & "           }" & vbCrLf & "           else {" & vbCrLf & "              if (document.getElementById(arr[0]).disabled == true || document.getElementById(arr[1]).disabled == true ) {" & vbCrLf & "                 document.getElementById('")
         __w.Write(lnkJustificativa1.ClientID)
         __w.Write("').disabled = true;" & vbCrLf & "                 document.getElementById('")
         __w.Write(lnkJustificativa1.ClientID)
@@ -1068,7 +1067,7 @@ Public Class paginas_pgalterarbatidas_aspx
         __w.Write(lnkJustificativa5.ClientID)
         __w.Write("').disabled = true;" & vbCrLf & "                 document.getElementById('")
         __w.Write(lnkJustificativa5.ClientID)
-        Me.WriteUTF8ResourceString(__w, 12203, 891, False)
+        __w.Write("').style.color = ""#CCCCCC"";" & vbCrLf & vbCrLf & "              }" & vbCrLf & "           }" & vbCrLf & "       }" & vbCrLf & "   </script>" & vbCrLf)
     End Sub
 
     <DebuggerNonUserCode()>
@@ -1101,12 +1100,12 @@ Public Class paginas_pgalterarbatidas_aspx
     End Function
 
     <DebuggerNonUserCode()>
-    Public Overridable Function BeginProcessRequest(ByVal context As HttpContext, ByVal cb As AsyncCallback, ByVal data As Object) As IAsyncResult Implements System.Web.IHttpAsyncHandler.BeginProcessRequest
+    Public Overridable Function BeginProcessRequest(ByVal context As HttpContext, ByVal cb As AsyncCallback, ByVal data As Object) As IAsyncResult
         Return Me.AspCompatBeginProcessRequest(context, cb, data)
     End Function
 
     <DebuggerNonUserCode()>
-    Public Overridable Sub EndProcessRequest(ByVal ar As IAsyncResult) Implements System.Web.IHttpAsyncHandler.EndProcessRequest
+    Public Overridable Sub EndProcessRequest(ByVal ar As IAsyncResult)
         Me.AspCompatEndProcessRequest(ar)
     End Sub
 
