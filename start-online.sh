@@ -12,4 +12,9 @@ if [ ! -f "$reg/values.xml" ]; then
   printf '<values>\n<value name="sShortDate"\ntype="string">dd/MM/yyyy</value>\n</values>\n' > "$reg/values.xml"
 fi
 [ -f psec.dat ] || sqlite3 psec.dat < ../db/schema.sql
+# Application.DoEvents, which the device operations call, needs a display under Mono: a virtual one when there is none.
+if [ -z "$DISPLAY" ] && command -v Xvfb >/dev/null; then
+  Xvfb :94 -screen 0 640x480x8 >/dev/null 2>&1 &
+  export DISPLAY=:94
+fi
 exec mono-service -l:"$PWD/Ponto4Online.lock" -m:Ponto4Online "$@" Ponto4Online.exe

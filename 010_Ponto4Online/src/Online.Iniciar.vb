@@ -51,6 +51,9 @@ Partial Public Class Online
             mSERVICE_HOST.AddServiceEndpoint(GetType(IServidorComunicacao), New NetTcpBinding(SecurityMode.None), _
                                              "net.tcp://" & ip & ":" & PORTA_SERVIDOR.ToString & "/Ponto4Online")
             mSERVICE_HOST.Open()
+            ' Mono's host leaves an open transaction as the ambient one of this thread, and the database
+            ' writes made later on it would join that transaction and be lost.
+            System.Transactions.Transaction.Current = Nothing
 
             oTCP.IniciarEscutarPorta(NUMERO_PORTA_TCP_REC)
 

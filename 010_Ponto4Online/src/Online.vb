@@ -1146,7 +1146,7 @@ Public Class Online
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaDataHora(equipamentos(indice_equip).ThreadIndex, Now)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1235,7 +1235,7 @@ Public Class Online
                                                   If _cancelouComu Then oKernel.EndLargeTransfer(equipamentos(indice_equip).ThreadIndex) : Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaListaAcesso(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1250,7 +1250,7 @@ Public Class Online
                                                   If _cancelouComu Then oKernel.EndLargeTransfer(equipamentos(indice_equip).ThreadIndex) : Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaPeriodos(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1265,7 +1265,7 @@ Public Class Online
                                                   If _cancelouComu Then oKernel.EndLargeTransfer(equipamentos(indice_equip).ThreadIndex) : Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaHorarios(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1299,7 +1299,7 @@ Public Class Online
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaAcionamentos(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1329,7 +1329,7 @@ Public Class Online
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaFeriados(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1359,7 +1359,7 @@ Public Class Online
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaMsgsEspecificas(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1389,7 +1389,7 @@ Public Class Online
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.EnviaFuncoes(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1572,7 +1572,7 @@ FIM:
                                                   If _cancelouComu Then Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.Bio_DelTemplateTodas(equipamentos(indice_equip).ThreadIndex)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1604,7 +1604,7 @@ FIM:
                                                       If _cancelouComu Then Exit For
                                                       _ultimoErroKernel = 0
                                                       resposta.Erro = Not oKernel.Bio_DelTemplate(equipamentos(indice_equip).ThreadIndex, dr("template_codigo").ToString, True)
-                                                      If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                      If Not ContinuarTentando(indice_equip) Then Exit While
                                                   End While
 
                                                   If resposta.Erro Then
@@ -1709,7 +1709,7 @@ FIM:
                                                           If _cancelouComu Then Return resposta
                                                           _ultimoErroKernel = 0
                                                           exist_usuario = oKernel.Bio_UsuarioExiste(equipamentos(indice_equip).ThreadIndex, dr("template_codigo"))
-                                                          If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                          If Not ContinuarTentando(indice_equip) Then Exit While
                                                       End While
                                                       If RetornaUltimoErro(indice_equip) <> 0 Then
                                                           resposta.Mensagem = RetornaErroHenry7x(RetornaUltimoErro(indice_equip))
@@ -1804,7 +1804,7 @@ FIM:
                                                                                                   documento, _
                                                                                                   cei, _
                                                                                                   tipo)
-                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                  If Not ContinuarTentando(indice_equip) Then Exit While
                                               End While
                                               If resposta.Erro Then
                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1874,9 +1874,9 @@ FIM:
                                                                                                           pis, nome, _
                                                                                                           verificar_digital, _
                                                                                                           operacao)
-                                                      If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Or RetornaUltimoErro(equipamentos(indice_equip).ThreadIndex) = 19 Then Exit While
+                                                      If Not ContinuarTentando(indice_equip) Or RetornaUltimoErro(indice_equip) = 19 Then Exit While
                                                   End While
-                                                  If RetornaUltimoErro(equipamentos(indice_equip).ThreadIndex) = 19 Then resposta.Erro = False
+                                                  If RetornaUltimoErro(indice_equip) = 19 Then resposta.Erro = False
 
                                                   If resposta.Erro Then
                                                       resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1895,7 +1895,7 @@ FIM:
                                                       If _cancelouComu Then Return resposta
                                                       _ultimoErroKernel = 0
                                                       resposta.Erro = Not oKernel.RecebeListaUsuarioEquipamento(equipamentos(indice_equip).ThreadIndex)
-                                                      If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                      If Not ContinuarTentando(indice_equip) Then Exit While
                                                   End While
                                                   If resposta.Erro Then
                                                       resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1938,9 +1938,9 @@ FIM:
                                                                   resposta.Erro = Not oKernel.EnviaUsuarioEquipamento(equipamentos(indice_equip).ThreadIndex, existe("matriculas").ToString, _
                                                                                                                       pis, "", _
                                                                                                                       False, SOperacaoUsuarioEquipamento.UsuarioEquip_DELETE)
-                                                                  If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Or RetornaUltimoErro(equipamentos(indice_equip).ThreadIndex) = 19 Then Exit While
+                                                                  If Not ContinuarTentando(indice_equip) Or RetornaUltimoErro(indice_equip) = 19 Then Exit While
                                                               End While
-                                                              If RetornaUltimoErro(equipamentos(indice_equip).ThreadIndex) = 19 Then resposta.Erro = False
+                                                              If RetornaUltimoErro(indice_equip) = 19 Then resposta.Erro = False
 
                                                               If resposta.Erro Then
                                                                   resposta.Mensagem = RetornaErroHenry7x(oKernel.ThreadLastError(equipamentos(indice_equip).ThreadIndex))
@@ -1974,14 +1974,14 @@ FIM:
                                                       If _cancelouComu Then Return resposta
                                                       _ultimoErroKernel = 0
                                                       resposta.Erro = Not oKernel.ColetaEventos(equipamentos(indice_equip).ThreadIndex, RetornaCaminhoAFD(CodigoEquipamento))
-                                                      If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                      If Not ContinuarTentando(indice_equip) Then Exit While
                                                   End While
                                               Else
                                                   While True
                                                       If _cancelouComu Then Return resposta
                                                       _ultimoErroKernel = 0
                                                       resposta.Erro = Not oKernel.ColetaEventosEx(equipamentos(indice_equip).ThreadIndex, RetornaCaminhoAFD(CodigoEquipamento), Data, "", "", "", "", SIdEmpregador.SIdEmpregador_Negocio)
-                                                      If Not ContinuarTentando(equipamentos(indice_equip).ThreadIndex) Then Exit While
+                                                      If Not ContinuarTentando(indice_equip) Then Exit While
                                                   End While
                                               End If
 

@@ -1,0 +1,208 @@
+Imports System.Net.Sockets
+Imports System.ServiceModel
+Imports Kernel7x
+
+<CallbackBehavior(UseSynchronizationContext:=False, ConcurrencyMode:=ConcurrencyMode.Multiple)>
+Public Class Retorno
+    Implements IComunicacaoCallback
+    Public ReadOnly Linhas As New List(Of Dictionary(Of String, Object))
+    Public Resultado As RespostaComunicacao
+    Public ReadOnly Fim As New Threading.ManualResetEvent(False)
+
+    Public Sub Progresso(Mensagem As String, Atual As Integer, Total As Integer) Implements IComunicacaoCallback.Progresso
+    End Sub
+
+    Public Sub LinhaDadosRetorno(Linha() As DadosCelula) Implements IComunicacaoCallback.LinhaDadosRetorno
+        Linhas.Add(Linha.ToDictionary(Function(c) c.NomeColuna, Function(c) c.ValorColuna))
+    End Sub
+
+    Public Sub FimComunicacao(Resultado As RespostaComunicacao) Implements IComunicacaoCallback.FimComunicacao
+        Me.Resultado = Resultado
+        Fim.Set()
+    End Sub
+End Class
+
+<Collection("Servico")>
+Public Class OnlineTests
+    Private ReadOnly s As Servico
+
+    Public Sub New(s As Servico)
+        Me.s = s
+    End Sub
+
+    ' Calls the service as the desktop program does: a duplex channel, then the rows and the end by callback.
+    Private Function Chama(acao As Action(Of IServidorComunicacao)) As Retorno
+        Dim r As New Retorno
+        Dim f As New DuplexChannelFactory(Of IServidorComunicacao)(New InstanceContext(r), New NetTcpBinding(SecurityMode.None), "net.tcp://127.0.0.1:4950/Ponto4Online")
+        Try
+            acao(f.CreateChannel())
+            Assert.True(r.Fim.WaitOne(30000), "FimComunicacao")
+        Finally
+            f.Abort()
+            ' Mono's channel leaves an open transaction as the ambient one of this thread (see Online.Iniciar).
+            Transactions.Transaction.Current = Nothing
+        End Try
+        Return r
+    End Function
+
+    Private Function Conectado() As Boolean
+        Dim resposta As Boolean
+        Chama(Sub(c)
+                  resposta = c.RetornaStatusComunicacao(1)
+                  c.IniciarEnviarDataHora("1")
+              End Sub)
+        Return resposta
+    End Function
+
+    Private Shared Function Tabela(nome As String, colunas As String, ParamArray linhas()() As Object) As DataTable
+        Dim t As New DataTable(nome)
+        For Each c In colunas.Split(","c)
+            t.Columns.Add(c)
+        Next
+        For Each l In linhas
+            t.Rows.Add(l)
+        Next
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub IniciaEParaComRelogioEndpointEEscuta()
+        Dim inicios = Function() File.ReadAllText(Directory.GetFiles(s.Pasta & "LogComunicacao").Single).Split({"Inicia - Equipamento: 1"}, StringSplitOptions.None).Length
+        Dim antes = inicios()
+        Assert.True(Servico.Espera(AddressOf Conectado, 5))
+        Dim escuta = CType(CType(Servico.Campo(Servico.Campo(s.Online, "oTCP"), "server"), TcpListener).LocalEndpoint, Net.IPEndPoint)
+        Assert.Equal(4951, escuta.Port)
+        s.Parar()
+        Try
+            Assert.Throws(Of SocketException)(Function() New TcpClient("127.0.0.1", 4950))
+            Assert.Throws(Of SocketException)(Function() New TcpClient(escuta.Address.ToString, 4951))
+            Assert.Equal("False", s.Consulta("select valor from configs where nome = 'RodandoOnline'").Rows(0)(0))
+        Finally
+            s.Iniciar()
+        End Try
+        Assert.True(Servico.Espera(AddressOf Conectado, 5))
+        Assert.Equal(antes + 1, inicios())
+    End Sub
+
+    <Fact>
+    Public Sub RegistroOnlineLiberadoGravadoENegadoRegistrado()
+        Dim th = s.ThreadDe("1")
+        Dim agora = Now
+        s.Kernel.SimulaRegistroOnline(th, New Registro With {.Matricula = "123", .Data = agora})
+        Assert.Equal(SAcessoOnline.AcessoOnline_LIBERADO, s.Kernel.Equipamento(th).UltimaResposta)
+        Assert.Equal("Maria da Silva  Entrada " & agora.ToString("HH:mm") & "   ", s.Kernel.Equipamento(th).UltimaMensagem)
+
+        s.Kernel.SimulaRegistroOnline(th, New Registro With {.Matricula = "777", .Data = agora, .Saida = True})
+        Assert.Equal(SAcessoOnline.AcessoOnline_NEGADO, s.Kernel.Equipamento(th).UltimaResposta)
+        Dim negado = s.Consulta("select motivo, equipamento_id, saida from acessos_negados where n_identificador = '777'")
+        Assert.Equal({"Bloqueado", "1", "True"}, negado.Rows.Cast(Of DataRow).Single.ItemArray.Select(Function(v) v.ToString))
+
+        Assert.True(Servico.Espera(Function() s.Consulta("select id from batidas where funcionario_id = 1 and entrada1 = '" & agora.ToString("HH:mm") & "'").Rows.Count = 1, 15))
+    End Sub
+
+    <Fact>
+    Public Sub RegistrosOfflineGravadosENoArquivo()
+        s.Kernel.SimulaRegistrosOffline(s.ThreadDe("1"),
+            New Registro With {.Matricula = "123", .Data = #1/5/2026 7:58:00 AM#},
+            New Registro With {.Matricula = "123", .Data = #1/5/2026 12:01:00 PM#, .Saida = True},
+            New Registro With {.Matricula = "123", .Data = #1/5/2026 12:30:00 PM#, .Negado = True})
+        Assert.Empty(s.Relogio("1").Registros)
+        Dim dia = Function() String.Join(" ", s.Consulta("select entrada1, saida1, entrada2 from batidas where funcionario_id = 1 and data like '2026-01-05%'").Rows.Cast(Of DataRow).Select(Function(b) String.Join(",", b.ItemArray)))
+        Assert.True(Servico.Espera(Function() dia() = "07:58,12:01,", 15), dia())
+        Assert.Contains("00000000000000000123 05/01/2026 07:58 E 001 000", File.ReadAllText(Directory.GetFiles(s.Pasta & "Batidas").Single))
+    End Sub
+
+    <Fact>
+    Public Sub DigitaisCarregadasNoRelogio()
+        Assert.True(Servico.Espera(Function() s.Kernel.TemplatesCarregados.Contains("123|0|ABC"), 15))
+    End Sub
+
+    <Fact>
+    Public Sub MensagemOnOffParaEReiniciaORelogio()
+        Dim escuta = CType(CType(Servico.Campo(Servico.Campo(s.Online, "oTCP"), "server"), TcpListener).LocalEndpoint, Net.IPEndPoint)
+        Dim antes = s.ThreadDe("1")
+        Dim envia = Sub(texto As String)
+                        Using c As New TcpClient(escuta.Address.ToString, escuta.Port)
+                            c.GetStream.Write(Text.Encoding.ASCII.GetBytes(texto), 0, texto.Length)
+                        End Using
+                    End Sub
+        envia("OFF1")
+        Assert.True(Servico.Espera(Function() s.Kernel.Equipamento(antes) Is Nothing, 5))
+        envia("on1")
+        Assert.True(Servico.Espera(Function() s.ThreadDe("1") <> antes AndAlso s.Relogio("1") IsNot Nothing, 5))
+        Assert.True(Servico.Espera(AddressOf Conectado, 5))
+    End Sub
+
+    <Fact>
+    Public Sub AvisoPorEmailQuandoORelogioNaoComunica()
+        Dim th = s.ThreadDe("1")
+        s.Kernel.SimulaStatus(th, 1)
+        Try
+            Dim corpo = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("O equipamento 1 não está comunicando."))
+            Assert.True(Servico.Espera(Function() s.Emails.Any(Function(m) m.Contains("To: rh@exemplo.com.br") AndAlso m.Contains(corpo)), 10))
+        Finally
+            s.Kernel.SimulaStatus(th, 0)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OperacoesWcfNoRelogio()
+        Dim ok = Sub(r As Retorno)
+                     Assert.False(r.Resultado.Erro, r.Resultado.Mensagem)
+                 End Sub
+        ok(Chama(Sub(c) c.IniciarEnviarDataHora("1")))
+        Assert.InRange(s.Relogio("1").DataHora, Now.AddMinutes(-1), Now)
+
+        ok(Chama(Sub(c) c.IniciarEnviarListaAcesso("1",
+            Tabela("pessoas", "matricula,horario,verificar_digital,validade_inicio,validade_fim,master,visitante", {"123", 999, False, Date.MinValue, Date.MinValue, False, False}),
+            Tabela("horarios", "periodos", {"1"}),
+            Tabela("periodos", "horario,tolerancia,domingo,segunda,terca,quarta,quinta,sexta,sabado,feriado", {#8:00:00 AM#, 5, False, True, True, True, True, True, False, False}))))
+        Assert.Equal({"123;0;AcessoOnline_LIMITACAO_LIVRE;False;False;False;False"}, s.Relogio("1").Enviados("acesso"))
+        Assert.Equal({"08:00;5;False;True;True;True;True;True;False;False"}, s.Relogio("1").Enviados("periodos"))
+        Assert.Equal({"1"}, s.Relogio("1").Enviados("horarios"))
+
+        ok(Chama(Sub(c) c.IniciarEnviarSirenes("1", Tabela("sirenes", "horario,tempo,domingo,segunda,terca,quarta,quinta,sexta,sabado,feriado", {#12:00:00 PM#, 3, False, True, True, True, True, True, False, False}))))
+        Assert.Equal({"12:00;3;False;True;True;True;True;True;False;False"}, s.Relogio("1").Enviados("sirenes"))
+        ok(Chama(Sub(c) c.IniciarEnviarFeriados("1", Tabela("feriados", "data", {#12/25/2026#}))))
+        Assert.Equal({"2026-12-25"}, s.Relogio("1").Enviados("feriados"))
+        ok(Chama(Sub(c) c.IniciarEnviarMensagensEspecificas("1", Tabela("mensagens", "tempo,linha1,linha2,matriculas,data,todos_dias", {5, "Bom dia", "Maria", "123", #12/25/2026#, False}))))
+        Assert.Equal({"5;Bom dia;Maria;123;2026-12-25;False"}, s.Relogio("1").Enviados("mensagens"))
+        ok(Chama(Sub(c) c.IniciarEnviarFuncoes("1", Tabela("funcoes", "ativar,liberar_acesso,mensagem,tempo", {True, True, "Almoco", 3}))))
+        Assert.Equal({"True;True;Almoco;3"}, s.Relogio("1").Enviados("funcoes"))
+
+        Dim digitais = Tabela("digitais", "n_identificador,template_codigo,master", {"123", "123", False})
+        digitais.Columns.Add("template", GetType(Byte()))
+        digitais.Rows(0)("template") = New Byte() {65, 66, 67}
+        ok(Chama(Sub(c) c.IniciarEnviarDigitais("1", digitais)))
+        Dim lista = Chama(Sub(c) c.IniciarListarDigitais("1"))
+        ok(lista)
+        Assert.Equal("123", lista.Linhas.Single()("id"))
+        Dim recebidas = Chama(Sub(c) c.IniciarReceberDigitais("1", Tabela("lista", "template_codigo", {"123"})))
+        ok(recebidas)
+        Assert.Equal(New Byte() {65, 66, 67}, recebidas.Linhas.Single()("template"))
+        ok(Chama(Sub(c) c.IniciarApagarDigitais("1", Tabela("lista", "template_codigo", {"123"}))))
+        Assert.Empty(s.Relogio("1").Digitais)
+        ok(Chama(Sub(c) c.IniciarApagarTodasDigitais("1")))
+
+        ok(Chama(Sub(c) c.IniciarEnviarEmpregadorOrion6("1", Tabela("empregador", "razao_social,local,documento,cei,tipo", {"Empresa", "Matriz", "12345678000199", "", 0}))))
+        Assert.Equal("Empresa;Matriz;12345678000199;;0", s.Relogio("1").Empregador)
+        Dim envio = Chama(Sub(c) c.IniciarEnviarFuncionariosOrion6("1", Tabela("funcionarios", "matriculas,nome,pis,verificar_digital,operacao", {"123", "Maria", "012345678901", False, "I"})))
+        ok(envio)
+        Assert.Equal("012345678901", envio.Linhas.Single()("pis"))
+        Assert.Equal("Maria", s.Relogio("1").Usuarios("012345678901")(2))
+
+        s.Relogio("1").Registros.Add(New Registro With {.Matricula = "012345678901", .Data = #3/5/2026 8:15:00 AM#})
+        Dim afd = Chama(Sub(c) c.IniciarReceberRegistrosOrion6("1", Nothing))
+        ok(afd)
+        Assert.Equal("00000000130503202608150123456789 01".Replace(" ", ""), afd.Linhas.Single()("linha"))
+        Dim regs = Chama(Sub(c) c.IniciarReceberRegistros("1"))
+        ok(regs)
+        Assert.Equal(#3/5/2026 8:15:00 AM#, regs.Linhas.Single()("datahora"))
+        Assert.Empty(s.Relogio("1").Registros)
+
+        Chama(Sub(c)
+                  c.Cancelar()
+                  c.IniciarEnviarDataHora("1")
+              End Sub)
+    End Sub
+End Class
