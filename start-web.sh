@@ -50,6 +50,8 @@ http {
   server {
     listen 127.0.0.1:$port;
     root $inst/web;
+    # fastcgi-mono-server4 sends text/html without a charset; the pages are UTF-8.
+    charset utf-8;
     location = / { return 302 /Paginas/pgLogin.aspx; }
     location ~* ^/(bin|App_Data)/ { return 404; }
     location ~* \.(aspx|ashx|axd|asmx|config)\$ {

@@ -99,7 +99,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            </div>" &
                 vbCrLf & "        </div>" &
                 vbCrLf &
-                vbCrLf & "        <iframe id=""frmJornadas"" src=""pgCalculoJornadas.aspx"" frameborder=""0"" style=""width:300px; height:240px; border:0px;""></iframe>" &
+                vbCrLf & "        <iframe id=""frmJornadas"" src=""pgCalculoJornadas.aspx"" frameborder=""0"" style=""width:300px; height:170px; border:0px;""></iframe>" &
                 vbCrLf &
                 vbCrLf & "        <div style=""width:100%; height:30px;"">" &
                 vbCrLf & "            <div class=""PaginasPanelBotaoBorda"" style=""width:75px;"">" &
