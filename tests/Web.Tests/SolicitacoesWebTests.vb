@@ -7,6 +7,7 @@ Public Class SolicitacoesWebTests
     Implements IClassFixture(Of Site)
 
     ' Ana heads unit 01 (Bruno, Carla, Davi, Eva); Zeca is in unit 02. Gil answers for 01.02 and only marks as seen.
+    ' Eva's 13 requests that change nothing fill Ana's list to a second page (13 a page).
     Private Const Dados As String = "
 insert or replace into estruturas values (9, '02', 'Outra', null);
 insert or replace into estruturas_responsaveis values (1, 3, 8);
@@ -17,7 +18,9 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, entrada1, said
  (102, 9, '2026-05-04 00:00:00', 0, '08:00', null, 'pedido-zeca', '2026-05-06 10:00:00', 9),
  (103, 3, '2026-05-05 00:00:00', 0, '08:00', '12:00', 'pedido-carla', '2026-05-06 10:00:00', 3),
  (104, 4, '2026-05-05 00:00:00', 0, '08:00', '12:00', 'pedido-davi', '2026-05-06 10:00:00', 4),
- (105, 5, '2026-05-05 00:00:00', 3, '20:00', '23:00', 'pedido-eva', '2026-05-06 10:00:00', 5);"
+ (105, 5, '2026-05-05 00:00:00', 3, '20:00', '23:00', 'pedido-eva', '2026-05-06 10:00:00', 5);
+insert or replace into web_acoes (id, funcionario_id, data, tipo, obs_tela, data_solicitacao) select 200 + n, 5, '2026-06-' || printf('%02d', n) || ' 00:00:00', 0, 'eva-' || n, '2026-06-30 10:00:00'
+ from (with recursive c(n) as (select 1 union all select n + 1 from c where n < 13) select n from c);"
 
     Private ReadOnly site As Site
 
@@ -56,6 +59,15 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, entrada1, said
         Assert.Contains("pedido-bruno", ana.Html)
         Assert.Contains("pedido-carla", ana.Html)
         Assert.DoesNotContain("pedido-zeca", ana.Html)
+    End Sub
+
+    <Fact>
+    Public Sub Lista_SegundaPaginaColoreSuasProprias()
+        Dim ana = Solicitacoes("10", "s1")
+        Assert.Contains("background-color:#FFEEEE", ana.Html)
+        ana.Envia("grvGrade", "__EVENTARGUMENT", "Page$2")
+        Assert.Contains("eva-13", ana.Html)
+        Assert.DoesNotContain("background-color:#FFEEEE", ana.Html)
     End Sub
 
     <Fact>
