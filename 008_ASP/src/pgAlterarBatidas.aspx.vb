@@ -82,6 +82,13 @@ Public Class Paginas_pgAlterarBatidas
 
 #Region "Carrega página"
 
+    Protected Sub Page_PreInit(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreInit
+
+        ' Full postbacks: Mono's partial update of updPagina drops the panels nested in it.
+        CType(Master.FindControl("ScriptManager1"), ScriptManager).EnablePartialRendering = False
+
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If Not Page.IsPostBack Then
@@ -93,15 +100,7 @@ Public Class Paginas_pgAlterarBatidas
             ' Pairs 4 and 5 stay in the page for the client script, hidden outside ten-punch mode.
             If Not CBool(Session("EspecialPontoDezBatidas")) Then divPonto10.Style("display") = "none"
 
-        End If
-
-    End Sub
-
-    Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LoadComplete
-
-        ' After the master page's login check: the day opens on today.
-        If Not Page.IsPostBack Then
-
+            ' The page opens on today.
             txtData.Text = Date.Today.ToString("dd/MM/yyyy")
             CarregaDados()
 
@@ -200,10 +199,8 @@ Public Class Paginas_pgAlterarBatidas
             txt.Enabled = habilita
         Next
         txtObservacao.Enabled = habilita
-        ' Read by the client bloq(): True greys the justification links of the locked fields. The
-        ' hidden field lies outside the updated panel, so a partial update runs bloq() again itself.
+        ' Read by the client bloq(): True greys the justification links of the locked fields.
         hidBloq.Value = (Not habilita).ToString()
-        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "bloq", "perm = '" & hidBloq.Value & "'; bloq();", True)
 
     End Sub
 
