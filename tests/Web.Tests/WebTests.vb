@@ -109,7 +109,7 @@ Public Class Navegador
 
     ''' <summary>The full name (ctl00$...$id) of a control of the page.</summary>
     Public Function Nome(id As String) As String
-        Dim m = Regex.Match(Html, "[\w$]*\$" & Regex.Escape(id) & "\b")
+        Dim m = Regex.Match(Html, "(?<![\w$])[\w$]*\$" & Regex.Escape(id) & "\b")
         Return If(m.Success, m.Value, id)
     End Function
 

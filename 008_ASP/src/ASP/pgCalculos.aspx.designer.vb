@@ -11,7 +11,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class paginas_pgcalculos_aspx
         Inherits Global.Paginas_pgCalculos
-        Implements System.Web.IHttpAsyncHandler
+        ' Served as a synchronous handler: Mono has no AspCompat (STA) request mode.
 
         Private Shared __initialized As Boolean
 
@@ -24,7 +24,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/Paginas/pgCalculos.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies(7) As String
                 dependencies(0) = "~/Paginas/pgCalculos.aspx"
                 dependencies(1) = "~/Paginas/MasterPage.master"
@@ -53,13 +52,13 @@ Namespace ASP
         End Sub
 
         Private Sub __RenderContentHead(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 13094, 1103, True)
+            __w.Write(vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        function mostrar(id, exibir) {" & vbCrLf & "            document.getElementById(id).style.display = exibir ? '' : 'none';" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        function carregando(exibir) {" & vbCrLf & "            document.getElementById('divCarregando').style.display = exibir ? '' : 'none';" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        var esperaRel = 0;" & vbCrLf & "        var idHidRel = """)
             __w.Write(hidRel.ClientID)
-            Me.WriteUTF8ResourceString(__w, 14197, 300, True)
+            __w.Write(""";" & vbCrLf & vbCrLf & "        function abreRelatorio() {" & vbCrLf & "            var hid = document.getElementById(idHidRel);" & vbCrLf & "            if (hid == null || hid.value == '') {" & vbCrLf & "                if (++esperaRel < 100) window.setTimeout(abreRelatorio, 100); else esperaRel = 0;" & vbCrLf & "                return;" & vbCrLf & "            }" & vbCrLf & "            esperaRel = 0;" & vbCrLf & "            window.open(hid.value);" & vbCrLf & "            hid.value = '';" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        function Atualizar_Click() {" & vbCrLf & "            var txtIni = document.getElementById(""")
             __w.Write(txtPeriodoIni.ClientID)
             __w.Write(""");" & vbCrLf & "                var txtFim = document.getElementById(""")
             __w.Write(txtPeriodoFim.ClientID)
-            Me.WriteUTF8ResourceString(__w, 14497, 571, True)
+            __w.Write(""");" & vbCrLf & "            if (txtIni.value != '' && txtFim.value != '') carregando(true);" & vbCrLf & "        }" & vbCrLf & vbCrLf & "        window.addEventListener('load', function () {" & vbCrLf & "            var hid = document.getElementById(idHidRel);" & vbCrLf & "            if (hid != null && hid.value != '') abreRelatorio();" & vbCrLf & "            if (typeof Sys != 'undefined' && Sys.WebForms)" & vbCrLf & "                Sys.WebForms.PageRequestManager.getInstance().add_endRequest(function () { carregando(false); });" & vbCrLf & "        });" & vbCrLf & "    </script>" & vbCrLf)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -938,9 +937,9 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControlContentBody(ByVal __ctrl As Control)
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15068, 428, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <div id=""pagina"">" & vbCrLf & "        <div id=""divLinks"" class=""PaginasLabel"" style=""text-align:right;"">" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgAlterarBatidas.aspx"">Alterar Batidas</a> |" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgJustificativas.aspx"">Justificativas</a> |" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgAbonosParciais.aspx"">Abonos Parciais</a> |" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgSobreAviso.aspx"">Sobre Aviso</a> |" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgCalculadora.aspx"">Calculadora de Horas</a> |" & vbCrLf & "            <a class=""GridHyperlink"" href=""pgSenha.aspx"">Alterar Senha</a>" & vbCrLf & "        </div>" & vbCrLf & "        <div id=""divCarregando"" style=""display:none; position:absolute; left:45%; top:200px; z-index:10;"">" & vbCrLf & "            "))
             parser.AddParsedSubObject(Me.__BuildControllblCarregando())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15496, 295, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "        <div id=""topo"">" & vbCrLf & "            <div id=""titulo"">" & vbCrLf & "                "))
             parser.AddParsedSubObject(Me.__BuildControllblTitulo())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            </div>" & vbCrLf & "            "))
             parser.AddParsedSubObject(Me.__BuildControlupdResposta())
@@ -964,15 +963,15 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControllstColunas())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "                " & vbCrLf & "                <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left; margin-top:8px;"">" & vbCrLf & "                    <div class=""PaginasPanelBotao"">" & vbCrLf & "                        "))
             parser.AddParsedSubObject(Me.__BuildControllnkColunasSelecionadasOK())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15791, 268, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "                <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:right; margin-top:8px;"">" & vbCrLf & "                    <div class=""PaginasPanelBotao"">" & vbCrLf & "                        "))
             parser.AddParsedSubObject(Me.__BuildControllnkColunasSelecionadasCancelar())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16059, 291, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & vbCrLf & "            <div id=""divImpressao"" class=""PaginasPanel"" style=""width:450px; height:320px; position:absolute; left:30%; top:150px; padding:10px 10px 10px 10px; z-index:5; display:none;"">" & vbCrLf & "                "))
             parser.AddParsedSubObject(Me.__BuildControllblImpressaoTitulo())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                <br />" & vbCrLf & "                " & vbCrLf & "                <p>"))
             parser.AddParsedSubObject(Me.__BuildControllblImpressaoSubtitulo())
             parser.AddParsedSubObject(New LiteralControl("</p>" & vbCrLf & "                " & vbCrLf & "                <div style=""height:200px; overflow:auto; background-color:#FFFFFF; border:solid 1px #8CA5C3; float: left; width: 50%;"">" & vbCrLf & "                    "))
             parser.AddParsedSubObject(Me.__BuildControllstImpressaoColunas())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16350, 268, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </div>" & vbCrLf & vbCrLf & "                <div style=""float:left; width:45%; padding-left:10px;"">" & vbCrLf & "                    <div style=""height: 20px; width: auto;"">" & vbCrLf & "                        "))
             parser.AddParsedSubObject(Me.__BuildControlLabel1())
             parser.AddParsedSubObject(New LiteralControl(" <br />" & vbCrLf & "                    </div>" & vbCrLf & vbCrLf & "                    <div style=""height: 20px; width: auto;"">" & vbCrLf & "                        "))
             parser.AddParsedSubObject(Me.__BuildControlchkTOTAIS_RODAPE())
@@ -986,9 +985,9 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControlchkMINIATURA_HORARIO())
             parser.AddParsedSubObject(New LiteralControl("<br />" & vbCrLf & "                    </div>" & vbCrLf & "                    " & vbCrLf & "                    <div style=""height: 20px; width: auto;"">" & vbCrLf & "                        "))
             parser.AddParsedSubObject(Me.__BuildControlchkOBS())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16618, 319, True))
+            parser.AddParsedSubObject(New LiteralControl("<br />" & vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & vbCrLf & "                <div style=""clear:both;"">" & vbCrLf & "                    <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:left; margin-top:8px;"">" & vbCrLf & "                        <div class=""PaginasPanelBotao"">" & vbCrLf & "                            "))
             parser.AddParsedSubObject(Me.__BuildControllnkImprimirOK())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16937, 272, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                    <div class=""PaginasPanelBotaoBorda"" style=""width:75px; float:right; margin-top:8px;"">" & vbCrLf & "                        <div class=""PaginasPanelBotao"">" & vbCrLf & "                            "))
             parser.AddParsedSubObject(Me.__BuildControllnkImprimirCancelar())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </div>" & vbCrLf & "                    </div>" & vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "        </div>" & vbCrLf & "        " & vbCrLf & "        "))
             parser.AddParsedSubObject(Me.__BuildControlupdGrade())
@@ -1031,12 +1030,12 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Public Overridable Function BeginProcessRequest(ByVal context As HttpContext, ByVal cb As AsyncCallback, ByVal data As Object) As IAsyncResult Implements IHttpAsyncHandler.BeginProcessRequest
+        Public Overridable Function BeginProcessRequest(ByVal context As HttpContext, ByVal cb As AsyncCallback, ByVal data As Object) As IAsyncResult
             Return Me.AspCompatBeginProcessRequest(context, cb, data)
         End Function
 
         <DebuggerNonUserCode()>
-        Public Overridable Sub EndProcessRequest(ByVal ar As IAsyncResult) Implements IHttpAsyncHandler.EndProcessRequest
+        Public Overridable Sub EndProcessRequest(ByVal ar As IAsyncResult)
             Me.AspCompatEndProcessRequest(ar)
         End Sub
 
