@@ -109,16 +109,20 @@ Public Class Dados
             Next
         End Using
 
-        If bEXISTE Then
-            oCONN.Inicia_Update("configs")
-            oCONN.Insere_Where("nome", Config, Secullum.DBA.TiposCampos.xSTRING, "=")
-        Else
-            oCONN.Inicia_Insert("configs")
-            oCONN.Insere_Campo("nome", Config, Secullum.DBA.TiposCampos.xSTRING)
-        End If
+        SyncLock oCONN
 
-        oCONN.Insere_Campo("valor", Valor, Secullum.DBA.TiposCampos.xSTRING)
-        oCONN.Atualiza()
+            If bEXISTE Then
+                oCONN.Inicia_Update("configs")
+                oCONN.Insere_Where("nome", Config, Secullum.DBA.TiposCampos.xSTRING, "=")
+            Else
+                oCONN.Inicia_Insert("configs")
+                oCONN.Insere_Campo("nome", Config, Secullum.DBA.TiposCampos.xSTRING)
+            End If
+
+            oCONN.Insere_Campo("valor", Valor, Secullum.DBA.TiposCampos.xSTRING)
+            oCONN.Atualiza()
+
+        End SyncLock
 
     End Sub
 
@@ -151,10 +155,13 @@ Public Class Dados
 
     Private Sub Atualizar(tabela As String, id As Integer, campo As String, valor As Object, tipo As Secullum.DBA.TiposCampos)
 
-        oCONN.Inicia_Update(tabela)
-        oCONN.Insere_Where("id", id, Secullum.DBA.TiposCampos.Inteiro, "=")
-        oCONN.Insere_Campo(campo, valor, tipo)
-        oCONN.Atualiza()
+        ' The workers share this object, and the statement is built up in the connection.
+        SyncLock oCONN
+            oCONN.Inicia_Update(tabela)
+            oCONN.Insere_Where("id", id, Secullum.DBA.TiposCampos.Inteiro, "=")
+            oCONN.Insere_Campo(campo, valor, tipo)
+            oCONN.Atualiza()
+        End SyncLock
 
     End Sub
 
