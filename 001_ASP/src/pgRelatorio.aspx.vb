@@ -18,13 +18,18 @@ Public Class Paginas_pgRelatorio
 
         If TypeOf relatorio Is DataSet Then
             rel = CType(relatorio, DataSet)
+            Page.Title = rel.DataSetName
         Else
-            rel = New DataSet(If(Request.QueryString("tipo") = "web", "Solicitações", "Relatório"))
-            ' A copy: the session's table may be shown again.
-            If TypeOf relatorio Is DataTable Then rel.Tables.Add(CType(relatorio, DataTable).Copy())
+            rel = New DataSet()
+            If TypeOf relatorio Is DataTable Then
+                ' A copy: the session's table may be shown again.
+                Dim tabela As DataTable = CType(relatorio, DataTable).Copy()
+                If Request.QueryString("tipo") = "web" Then tabela.TableName = "Solicitações"
+                rel.Tables.Add(tabela)
+                Page.Title = tabela.TableName
+            End If
         End If
 
-        Page.Title = rel.DataSetName
         StiWebViewer1.Report = rel
 
     End Sub

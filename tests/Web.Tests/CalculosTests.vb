@@ -12,7 +12,8 @@ Public Class CalculosTests
 insert or replace into batidas (id, funcionario_id, data, entrada1, saida1, entrada2, saida2) values
  (1, 2, '2026-03-02 00:00:00', '08:00', '12:00', '13:00', '17:30'), (2, 2, '2026-03-04 00:00:00', '22:00', '02:00', 'FERIAS', '');
 insert or replace into justificativas (id, nome) values (1, 'FERIAS'), (2, 'ATESTADO');
-insert or replace into web_acoes (id, funcionario_id, data, tipo, obs_tela) values (1, 2, '2026-03-03 00:00:00', 0, 'Esqueci o crachá');"
+insert or replace into web_acoes (id, funcionario_id, data, tipo, entrada1, saida1, obs_tela, data_solicitacao, solicitante_id) values
+ (1, 2, '2026-03-03 00:00:00', 0, '08:00', '12:00', 'Esqueci o crachá', '2026-03-05 10:00:00', 2);"
 
     Private Shared ReadOnly Periodo() As String = {"txtPeriodoIni", "02/03/2026", "txtPeriodoFim", "04/03/2026"}
     Private ReadOnly site As Site
@@ -116,5 +117,13 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, obs_tela) valu
         Assert.Contains("<caption>Legenda de Justificativas</caption><tr><td>FERIAS</td></tr></table>", html)
         Assert.Contains("<td>03/03/2026</td><td>Esqueci o crachá</td>", html)
         Assert.Contains("intervalo 02/03/2026 a 04/03/2026. Nos termos da Portaria MTB", html)
+
+        ' pgSolicitacoesWeb's print: Ana lists Bruno's request and prints it.
+        Dim ana = Entra("10", "s1")
+        ana.Abre(site.Url & "pgSolicitacoesWeb.aspx")
+        ana.Envia("lnkImprimir")
+        Assert.Contains("window.open('pgRelatorio.aspx?tipo=web')", ana.Html)
+        ana.Abre(site.Url & "pgRelatorio.aspx?tipo=web")
+        Assert.Matches("<caption>Solicitações</caption>.*<td>Bruno</td>.*<td>Esqueci o crachá</td>", WebUtility.HtmlDecode(ana.Html))
     End Sub
 End Class
