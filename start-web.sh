@@ -19,7 +19,8 @@ export MONO_IOMAP=all
 # The database when there is none, and one user to log in with (Nº Folha 1, password 1234) when it holds no employee.
 [ -f "$inst/psec.dat" ] || sqlite3 "$inst/psec.dat" < "$here/db/schema.sql"
 if [ "$(sqlite3 "$inst/psec.dat" 'select count(*) from funcionarios')" = 0 ]; then
-  sqlite3 "$inst/psec.dat" "insert into funcionarios (id, nome, n_folha, n_identificador, web_senha) values (1, 'Administrador', '1', '1', '1234');"
+  sqlite3 "$inst/psec.dat" "insert or ignore into departamentos values (1, 'Geral'); insert or ignore into funcoes values (1, 'Geral');
+    insert into funcionarios (id, nome, n_folha, n_identificador, web_senha, departamento_id, funcao_id) values (1, 'Administrador', '1', '1', '1234', 1, 1);"
 fi
 
 # The short date format the login checks in the server account's registry, as the host holds it.
