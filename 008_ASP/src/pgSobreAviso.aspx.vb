@@ -44,6 +44,13 @@ Partial Class Paginas_pgSobreAviso
 
     End Sub
 
+    ' Mono restores these divs' style attribute from view state but not their Style collection, so
+    ' a display set back to the markup's value would be dropped: read the attribute again first.
+    Protected Sub Page_PreLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreLoad
+        divDados.Attributes("style") = divDados.Attributes("style")
+        divCalendario.Attributes("style") = divCalendario.Attributes("style")
+    End Sub
+
     Private Sub CarregaDados()
 
         Dim consisteDatas As Boolean = False

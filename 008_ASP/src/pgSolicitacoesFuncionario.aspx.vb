@@ -26,6 +26,12 @@ Partial Class Paginas_pgSolicitacoesFuncionario
 
     Private dtDADOS As DataTable
 
+    ' Mono restores the calendar div's style attribute from view state but not its Style
+    ' collection, so "display:none" set again would be dropped: read the attribute again first.
+    Protected Sub Page_PreLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreLoad
+        divCalendario.Attributes("style") = divCalendario.Attributes("style")
+    End Sub
+
     Protected Sub lnkCalendarioFechar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lnkCalendarioFechar.Click
         divCalendario.Style("display") = "none"
     End Sub

@@ -84,6 +84,7 @@ Public Class SolicitacoesTests
         Dim conclui = Function(data As String, ini As String) Resposta(n, "lnkConcluir", "txtData", data, "txtInicio", ini, "txtFim", "21:00", "txtObs", "plantão")
         Assert.Equal("Não é possível fazer solicitações em um dia anterior ao período encerrado", conclui("04/02/2026", "18:00"))
         Assert.Equal("Solicitação enviada com êxito", conclui("12/02/2026", "18:00"))
+        Assert.Matches("divDados""[^>]*display:none", n.Html)
         Assert.Equal("Não é possível alterar dados anteriores a data de fechamento", Resposta(n, "grvGrade$ctl02$lnkData"))
         n.Envia("grvGrade$ctl03$lnkData")
         Assert.Contains("value=""10/02/2026""", n.Html)

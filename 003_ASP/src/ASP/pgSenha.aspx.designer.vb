@@ -259,7 +259,9 @@ Namespace ASP
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control2))
             ctrl.ID = "updPagina"
             ctrl.UpdateMode = UpdatePanelUpdateMode.Conditional
-            ctrl.ChildrenAsTriggers = False
+            ' Mono writes the nested panels that update with this one into it only when it takes its
+            ' children as triggers; otherwise it sends them apart and then blanks them with this one.
+            ctrl.ChildrenAsTriggers = True
             __BuildControl__control4(ctrl.Triggers)
             Return ctrl
         End Function
