@@ -99,16 +99,16 @@ Public Class Download
             Dim pasta As String = remoto.Substring(0, remoto.LastIndexOf("/"c) + 1)
             Dim nome As String = remoto.Substring(pasta.Length)
 
-            ' Name, size and date of each remote file.
+            ' Name, size and date of each remote file, from the listing in Unix form (permissions, links,
+            ' owner, group, size, month, day, time or year, name) or DOS form (date, time, size or <DIR>, name).
             Dim arquivos As New List(Of Tuple(Of String, Long, Date))
-            Using resposta As FtpWebResponse = Pedido(pasta, WebRequestMethods.Ftp.ListDirectory).GetResponse, leitor As New StreamReader(resposta.GetResponseStream)
+            Using resposta As FtpWebResponse = Pedido(pasta, WebRequestMethods.Ftp.ListDirectoryDetails).GetResponse, leitor As New StreamReader(resposta.GetResponseStream)
                 Do While Not leitor.EndOfStream
-                    Dim arq As String = Path.GetFileName(leitor.ReadLine.Trim)
-                    If arq = "" Then Continue Do
-                    Dim tam As Long, data As Date
-                    Using r As FtpWebResponse = Pedido(pasta & arq, WebRequestMethods.Ftp.GetFileSize).GetResponse
-                        tam = r.ContentLength
-                    End Using
+                    Dim campos() As String = leitor.ReadLine.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim unix As Boolean = campos.Length >= 9 AndAlso Not Char.IsDigit(campos(0)(0))
+                    If campos.Length < 4 OrElse If(unix, campos(0).StartsWith("d"), campos(2) = "<DIR>") Then Continue Do
+                    Dim arq As String = String.Join(" ", campos, If(unix, 8, 3), campos.Length - If(unix, 8, 3))
+                    Dim tam As Long = CLng(campos(If(unix, 4, 2))), data As Date
                     Using r As FtpWebResponse = Pedido(pasta & arq, WebRequestMethods.Ftp.GetDateTimestamp).GetResponse
                         data = r.LastModified
                     End Using
