@@ -1,6 +1,3 @@
-Imports System.Web.UI
-Imports System.Web.UI.WebControls
-
 Public Class Paginas_pgCalculos
     Inherits PaginaPadrao
     Implements System.Web.SessionState.IRequiresSessionState
