@@ -9,7 +9,7 @@ Public Class ImageHandler
 
     Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
         Dim Foto As Object = DBNull.Value
-        Using Resultado As DataTable = New BancoDeDados(context.Server.MapPath("..\")).RetornaTabela("select foto from funcionarios where id = " & CInt(context.Request.QueryString("id")).ToString)
+        Using Resultado As DataTable = New BancoDeDados(context.Server.MapPath("..\")).RetornaTabela("select foto from funcionarios where id = @p0", CInt(context.Request.QueryString("id")))
             If Resultado.Rows.Count > 0 Then Foto = Resultado.Rows(0).Item("foto")
         End Using
 

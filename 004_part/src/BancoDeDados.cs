@@ -42,6 +42,11 @@ public class BancoDeDados
         return Dr;
     }
     //*********************************************************************************
+    public System.Data.DataTable RetornaTabela(string ComandoSQL, params object[] Valores)
+    {
+        return RetornaConexao().RetornaTabela(ComandoSQL, 0, Valores);
+    }
+    //*********************************************************************************
     public string DataSQL(DateTime Data)
     {
 

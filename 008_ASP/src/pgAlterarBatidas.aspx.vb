@@ -134,9 +134,9 @@ Public Class Paginas_pgAlterarBatidas
 
         Dim objBanco As New BancoDeDados(Server.MapPath("..\"))
         Dim data As Date = CDate(txtData.Text)
-        Dim filtro As String = " where funcionario_id = " & cabecalho.IDFuncionario & " and data = " & objBanco.DataSQL(data)
+        Dim filtro As String = " where funcionario_id = @p0 and data = @p1"
 
-        Using dt As DataTable = objBanco.RetornaTabela("select " & CAMPOS & ", obs_tela from web_acoes" & filtro & " and tipo = 0 and data_aceite is null")
+        Using dt As DataTable = objBanco.RetornaTabela("select " & CAMPOS & ", obs_tela from web_acoes" & filtro & " and tipo = 0 and data_aceite is null", cabecalho.IDFuncionario, data)
 
             If dt.Rows.Count > 0 Then
 
@@ -145,7 +145,7 @@ Public Class Paginas_pgAlterarBatidas
 
             Else
 
-                Using dtBatidas As DataTable = objBanco.RetornaTabela("select " & CAMPOS & " from batidas" & filtro)
+                Using dtBatidas As DataTable = objBanco.RetornaTabela("select " & CAMPOS & " from batidas" & filtro, cabecalho.IDFuncionario, data)
 
                     If dtBatidas.Rows.Count > 0 Then MostraLinha(dtBatidas.Rows(0))
 
@@ -179,7 +179,7 @@ Public Class Paginas_pgAlterarBatidas
         If Not CBool(Session("ModWeb_BloqEditMarcacoes")) Then Return "A alteração de batidas está bloqueada"
 
         Dim objBanco As New BancoDeDados(Server.MapPath("..\"))
-        Using dt As DataTable = objBanco.RetornaTabela("select web_data_fechamento from funcionarios where id = " & cabecalho.IDFuncionario)
+        Using dt As DataTable = objBanco.RetornaTabela("select web_data_fechamento from funcionarios where id = @p0", cabecalho.IDFuncionario)
 
             If dt.Rows.Count > 0 AndAlso dt.Rows(0)(0) IsNot DBNull.Value AndAlso CDate(dt.Rows(0)(0)) >= data Then
 
@@ -322,7 +322,7 @@ Public Class Paginas_pgAlterarBatidas
         Dim conn As Secullum.DBA.IDBConnection = objBanco.RetornaConexao()
 
         ' One pending request per employee and day: a new save replaces it.
-        Using dt As DataTable = objBanco.RetornaTabela("select id from web_acoes where data_aceite is null and funcionario_id = " & usuarioID & " and tipo = 0 and data = " & objBanco.DataSQL(data))
+        Using dt As DataTable = objBanco.RetornaTabela("select id from web_acoes where data_aceite is null and funcionario_id = @p0 and tipo = 0 and data = @p1", usuarioID, data)
 
             If dt.Rows.Count = 0 Then
 

@@ -231,8 +231,8 @@ Public Class Paginas_pgCalculos
         If ini = Nothing Then Return dt
 
         Dim BD As New BancoDeDados(Server.MapPath("..\"))
-        Using batidas As DataTable = BD.RetornaTabela("select * from batidas where funcionario_id = " & cabecalho.IDFuncionario &
-                                                      " and data >= " & BD.DataSQL(ini) & " and data <= " & BD.DataSQL(fim))
+        Using batidas As DataTable = BD.RetornaTabela("select * from batidas where funcionario_id = @p0 and data >= @p1 and data <= @p2",
+                                                      cabecalho.IDFuncionario, ini, fim)
             Dim dia As Date = ini
             While dia <= fim
                 Dim linha As DataRow = dt.NewRow()
@@ -279,9 +279,8 @@ Public Class Paginas_pgCalculos
     Private Function Observacoes() As DataTable
 
         Dim BD As New BancoDeDados(Server.MapPath("..\"))
-        Return BD.RetornaTabela("select data, obs_tela as obs from web_acoes where funcionario_id = " & cabecalho.IDFuncionario &
-                                " and data >= " & BD.DataSQL(CDate(txtPeriodoIni.Text)) & " and data <= " & BD.DataSQL(CDate(txtPeriodoFim.Text)) &
-                                " and obs_tela <> '' order by data")
+        Return BD.RetornaTabela("select data, obs_tela as obs from web_acoes where funcionario_id = @p0 and data >= @p1 and data <= @p2" &
+                                " and obs_tela <> '' order by data", cabecalho.IDFuncionario, CDate(txtPeriodoIni.Text), CDate(txtPeriodoFim.Text))
 
     End Function
 
@@ -351,7 +350,7 @@ Public Class Paginas_pgCalculos
         Dim dados As DataTable = MontaTabela(ini, fim)
 
         Dim nome As String = ""
-        Using func As DataTable = BD.RetornaTabela("select nome from funcionarios where id = " & cabecalho.IDFuncionario)
+        Using func As DataTable = BD.RetornaTabela("select nome from funcionarios where id = @p0", cabecalho.IDFuncionario)
             If func.Rows.Count > 0 Then nome = func.Rows(0)("nome").ToString()
         End Using
         Dim rel As New DataSet("Cálculos - " & nome & " - " & txtPeriodoIni.Text & " a " & txtPeriodoFim.Text)

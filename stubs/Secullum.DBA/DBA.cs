@@ -19,6 +19,7 @@ namespace Secullum.DBA
     public interface IDBConnection
     {
         DataTable RetornaTabela(string sql, int timeout);
+        DataTable RetornaTabela(string sql, int timeout, params object[] valores);
         bool TemRegistros(string sql, int timeout);
         string DataSQL(DateTime data);
         string BooleanSQL(bool valor);
@@ -66,14 +67,33 @@ namespace Secullum.DBA
 
         public DataTable RetornaTabela(string sql, int timeout)
         {
+            return RetornaTabela(sql, timeout, new object[0]);
+        }
+
+        /// <summary>A query whose values @p0, @p1... are given as parameters.</summary>
+        public DataTable RetornaTabela(string sql, int timeout, params object[] valores)
+        {
             using (DbConnection c = Abre())
-            using (DbCommand cmd = Comando(c, sql))
-            using (DbDataReader r = cmd.ExecuteReader())
+            using (DbCommand cmd = Comando(c, ""))
             {
-                DataTable dt = new DataTable();
-                dt.Load(r);
-                return dt;
+                foreach (object v in valores) Adiciona(cmd, Valor(v, TipoDe(v)));
+                cmd.CommandText = sql.Replace("@p", Parametro(0).Substring(0, 2));
+                using (DbDataReader r = cmd.ExecuteReader())
+                {
+                    DataTable dt = new DataTable();
+                    dt.Load(r);
+                    return dt;
+                }
             }
+        }
+
+        static TiposCampos TipoDe(object v)
+        {
+            if (v is DateTime) return TiposCampos.DataHora;
+            if (v is bool) return TiposCampos.Booleano;
+            if (v is int || v is short || v is long || v is byte) return TiposCampos.Inteiro;
+            if (v is double || v is decimal || v is float) return TiposCampos.Numero;
+            return TiposCampos.Texto;
         }
 
         public bool TemRegistros(string sql, int timeout)
