@@ -163,15 +163,19 @@ End Class
 <Collection("Servico")>
 Public Class ReconexaoTests
     <Fact> Sub ReconnectsWhenTheDatabaseComesBack()
-        Servico.NovoBanco(20)
+        ' Without the integration the task and communication passes meet the missing database together.
+        Servico.NovoBanco(10)
+        Servico.Executa("delete from configs")
         Dim s As GerTarefas = New Servico(False).Inicia()
         File.Move(Servico.Pasta & "psec.dat", Servico.Pasta & "psec.off")
-        Servico.Espera(Function() Servico.Log().Contains("Reconexão com o banco de dados"), 30)
+        Servico.Espera(Function() Servico.Log().Contains("Reconexão com o banco de dados"), 40)
         File.Copy(Servico.Pasta & "psec.off", Servico.Pasta & "psec.dat", True)
-        Servico.Executa("insert into agenda_tarefas (id, data, hora, tipo_momento, tipo_tarefa) values (1, '" & Servico.Hoje & "', '" & Servico.Hora & "', 0, 0)")
+        Servico.Executa("insert into configs values ('LegislacaoSistema', '0');" &
+                        "insert into agenda_tarefas (id, data, hora, tipo_momento, tipo_tarefa) values (1, '" & Servico.Hoje & "', '" & Now.ToString("HH:mm") & "', 0, 0)")
         Servico.Espera(Function() Servico.Valor("select resultado from agenda_tarefas where id = 1") <> "", 30)
         Servico.Para(s)
         Assert.Contains("conectado ao banco de dados", Servico.Log())
+        Assert.Single(Text.RegularExpressions.Regex.Matches(Servico.Log(), "Reconexão"))
         Assert.Equal("OK", Servico.Valor("select resultado from agenda_tarefas where id = 1"))
     End Sub
 End Class
