@@ -240,7 +240,7 @@ namespace Secullum.DBA
         protected override DbConnection NovaConexao()
         {
             if (!File.Exists(Arquivo)) throw new FileNotFoundException("Banco de dados não encontrado", Arquivo);
-            return new SqliteConnection("Data Source=" + Arquivo + ";Version=3;Default Timeout=30;DateTimeFormat=ISO8601");
+            return new SqliteConnection("Data Source=" + Arquivo + ";Version=3;Default Timeout=30;DateTimeFormat=ISO8601;FailIfMissing=True");
         }
 
         protected override string Parametro(int n) { return "@p" + n; }
