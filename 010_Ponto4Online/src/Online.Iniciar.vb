@@ -50,10 +50,11 @@ Partial Public Class Online
             mSERVICE_HOST = New ServiceHost(Me)
             mSERVICE_HOST.AddServiceEndpoint(GetType(IServidorComunicacao), New NetTcpBinding(SecurityMode.None), _
                                              "net.tcp://" & ip & ":" & PORTA_SERVIDOR.ToString & "/Ponto4Online")
-            mSERVICE_HOST.Open()
-            ' Mono's host leaves an open transaction as the ambient one of this thread, and the database
-            ' writes made later on it would join that transaction and be lost.
-            System.Transactions.Transaction.Current = Nothing
+            ' Opened on a thread of its own: Mono's host leaves a transaction scope as the ambient one of
+            ' the thread that opens it, and the database writes made later on that thread would join it.
+            Dim thrHOST As New System.Threading.Thread(AddressOf mSERVICE_HOST.Open)
+            thrHOST.Start()
+            thrHOST.Join()
 
             oTCP.IniciarEscutarPorta(NUMERO_PORTA_TCP_REC)
 

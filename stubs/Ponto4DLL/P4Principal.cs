@@ -34,7 +34,7 @@ namespace Ponto4DLL
         // "" when psec.dat answers again, else the error.
         public string ReconectarBancoDeDados()
         {
-            try { new Acesso(CaminhoAplicacao).Consulta("select count(*) from configs", 0); return ""; }
+            try { new RegsOffline.Banco().Consulta("select count(*) from configs"); return ""; }
             catch (Exception ex) { return ex.Message; }
         }
         // Allowed for a known employee (funcionarios.n_identificador) who is not hidden (invisivel); the display
@@ -42,7 +42,7 @@ namespace Ponto4DLL
         public bool ConsultaAcessoFuncionario(string nIdentificador, bool saida, bool AcessoMaster, int IDEquipamento, byte Funcao, bool UsouTeclado, ref string MsgDisplay, DateTime DataHora)
         {
             System.Data.DataTable dt;
-            try { dt = new Acesso(CaminhoAplicacao).Consulta("select nome, invisivel from funcionarios where n_identificador = @p0", nIdentificador); }
+            try { dt = new RegsOffline.Banco().Consulta("select nome, invisivel from funcionarios where n_identificador = @p0", nIdentificador); }
             catch (Exception) { MsgDisplay = " Falha processo    do servidor  "; return false; }
             bool liberado = dt.Rows.Count > 0 && !Convert.ToBoolean(dt.Rows[0]["invisivel"]);
             string linha1 = liberado ? Convert.ToString(dt.Rows[0]["nome"]) : "Acesso negado";
@@ -53,28 +53,6 @@ namespace Ponto4DLL
 
         static string Linha(string texto) { return (texto.Length > 16 ? texto.Substring(0, 16) : texto).PadRight(16); }
 
-        // psec.dat of the application folder, queried with one parameter.
-        class Acesso : Secullum.DBA.clsACCESS
-        {
-            public Acesso(string pasta) : base("Data Source=" + pasta + "psec.dat;") { }
-
-            public System.Data.DataTable Consulta(string sql, object valor)
-            {
-                using (System.Data.Common.DbConnection c = NovaConexao())
-                using (System.Data.Common.DbCommand cmd = c.CreateCommand())
-                {
-                    c.Open();
-                    cmd.CommandText = sql;
-                    System.Data.Common.DbParameter p = cmd.CreateParameter();
-                    p.ParameterName = Parametro(0);
-                    p.Value = valor;
-                    cmd.Parameters.Add(p);
-                    System.Data.DataTable dt = new System.Data.DataTable();
-                    using (System.Data.Common.DbDataReader r = cmd.ExecuteReader()) dt.Load(r);
-                    return dt;
-                }
-            }
-        }
         // Copies psec.dat to the file given; "" when done, else the error.
         public string DLLExecutaBackup(ref string caminho, ref DateTime PeriodoINI, ref DateTime PeriodoFim)
         {

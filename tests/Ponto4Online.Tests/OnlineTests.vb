@@ -31,17 +31,26 @@ Public Class OnlineTests
     End Sub
 
     ' Calls the service as the desktop program does: a duplex channel, then the rows and the end by callback.
+    ' On a thread of its own: Mono's channel leaves a transaction scope as the ambient one of its thread.
     Private Function Chama(acao As Action(Of IServidorComunicacao)) As Retorno
         Dim r As New Retorno
-        Dim f As New DuplexChannelFactory(Of IServidorComunicacao)(New InstanceContext(r), New NetTcpBinding(SecurityMode.None), "net.tcp://127.0.0.1:4950/Ponto4Online")
-        Try
-            acao(f.CreateChannel())
-            Assert.True(r.Fim.WaitOne(30000), "FimComunicacao")
-        Finally
-            f.Abort()
-            ' Mono's channel leaves an open transaction as the ambient one of this thread (see Online.Iniciar).
-            Transactions.Transaction.Current = Nothing
-        End Try
+        Dim erro As Exception = Nothing
+        Dim t As New Threading.Thread(
+            Sub()
+                Dim f As New DuplexChannelFactory(Of IServidorComunicacao)(New InstanceContext(r), New NetTcpBinding(SecurityMode.None), "net.tcp://127.0.0.1:4950/Ponto4Online")
+                Try
+                    acao(f.CreateChannel())
+                    If Not r.Fim.WaitOne(30000) Then Throw New TimeoutException("FimComunicacao")
+                    f.Close()
+                Catch ex As Exception
+                    erro = ex
+                Finally
+                    f.Abort()
+                End Try
+            End Sub)
+        t.Start()
+        t.Join()
+        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
         Return r
     End Function
 
@@ -67,7 +76,7 @@ Public Class OnlineTests
 
     <Fact>
     Public Sub IniciaEParaComRelogioEndpointEEscuta()
-        Dim inicios = Function() File.ReadAllText(Directory.GetFiles(s.Pasta & "LogComunicacao").Single).Split({"Inicia - Equipamento: 1"}, StringSplitOptions.None).Length
+        Dim inicios = Function() String.Concat(Directory.GetFiles(s.Pasta & "LogComunicacao").Select(AddressOf File.ReadAllText)).Split({"Inicia - Equipamento: 1"}, StringSplitOptions.None).Length
         Dim antes = inicios()
         Assert.True(Servico.Espera(AddressOf Conectado, 5))
         Dim escuta = CType(CType(Servico.Campo(Servico.Campo(s.Online, "oTCP"), "server"), TcpListener).LocalEndpoint, Net.IPEndPoint)
