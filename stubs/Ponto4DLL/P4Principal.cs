@@ -13,7 +13,7 @@ namespace Ponto4DLL
         public bool Inicializar(ref bool UsaComunicacaoOnline)
         {
             Caminho = CaminhoAplicacao;
-            try { new RegsOffline.Banco().Consulta("select count(*) from configs"); return true; }
+            try { new Banco().Consulta("select count(*) from configs"); return true; }
             catch (Exception) { return false; }
         }
         public void Finalizar() { }
@@ -34,7 +34,7 @@ namespace Ponto4DLL
         // "" when psec.dat answers again, else the error.
         public string ReconectarBancoDeDados()
         {
-            try { new RegsOffline.Banco().Consulta("select count(*) from configs"); return ""; }
+            try { new Banco().Consulta("select count(*) from configs"); return ""; }
             catch (Exception ex) { return ex.Message; }
         }
         // Allowed for a known employee (funcionarios.n_identificador) who is not hidden (invisivel); the display
@@ -42,7 +42,7 @@ namespace Ponto4DLL
         public bool ConsultaAcessoFuncionario(string nIdentificador, bool saida, bool AcessoMaster, int IDEquipamento, byte Funcao, bool UsouTeclado, ref string MsgDisplay, DateTime DataHora)
         {
             System.Data.DataTable dt;
-            try { dt = new RegsOffline.Banco().Consulta("select nome, invisivel from funcionarios where n_identificador = @p0", nIdentificador); }
+            try { dt = new Banco().Consulta("select nome, invisivel from funcionarios where n_identificador = @p0", nIdentificador); }
             catch (Exception) { MsgDisplay = " Falha processo    do servidor  "; return false; }
             bool liberado = dt.Rows.Count > 0 && !Convert.ToBoolean(dt.Rows[0]["invisivel"]);
             string linha1 = liberado ? Convert.ToString(dt.Rows[0]["nome"]) : "Acesso negado";
@@ -58,7 +58,7 @@ namespace Ponto4DLL
         {
             try
             {
-                string origem = new RegsOffline.Banco().Arquivo;
+                string origem = new Banco().Arquivo;
                 System.IO.File.Copy(origem, caminho.Replace('\\', System.IO.Path.DirectorySeparatorChar), true);
                 return "";
             }

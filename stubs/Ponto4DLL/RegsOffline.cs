@@ -116,56 +116,5 @@ namespace Ponto4DLL
 
         public short Retorna_ciclo_escala(ref DateTime Data, ref short EscalaID) { return default(short); }
         public ADODB.Recordset OrdenaRecordset() { return default(ADODB.Recordset); }
-
-        // The psec.dat of the application folder, through the database library, with parameters.
-        internal class Banco : Secullum.DBA.clsACCESS
-        {
-            public Banco() : base("Data Source=" + Pasta() + "psec.dat;") { }
-
-            internal static string Pasta()
-            {
-                string c = P4Principal.Caminho ?? "";
-                return c.EndsWith("\\") || c.EndsWith("/") ? c : c + "\\";
-            }
-
-            DbCommand Comando(DbConnection c, string sql, object[] valores)
-            {
-                DbCommand cmd = c.CreateCommand();
-                cmd.CommandText = sql;
-                for (int i = 0; i < valores.Length; i++)
-                {
-                    DbParameter p = cmd.CreateParameter();
-                    p.ParameterName = Parametro(i);
-                    object v = valores[i];
-                    p.Value = v is DateTime ? Valor(v, Secullum.DBA.TiposCampos.DataHora) : v is bool ? Valor(v, Secullum.DBA.TiposCampos.Booleano) : v ?? DBNull.Value;
-                    cmd.Parameters.Add(p);
-                }
-                return cmd;
-            }
-
-            public DataTable Consulta(string sql, params object[] valores)
-            {
-                using (DbConnection c = NovaConexao())
-                {
-                    c.Open();
-                    using (DbCommand cmd = Comando(c, sql, valores))
-                    using (DbDataReader r = cmd.ExecuteReader())
-                    {
-                        DataTable dt = new DataTable();
-                        dt.Load(r);
-                        return dt;
-                    }
-                }
-            }
-
-            public void Executa(string sql, params object[] valores)
-            {
-                using (DbConnection c = NovaConexao())
-                {
-                    c.Open();
-                    using (DbCommand cmd = Comando(c, sql, valores)) cmd.ExecuteNonQuery();
-                }
-            }
-        }
     }
 }

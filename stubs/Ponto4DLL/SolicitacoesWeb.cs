@@ -30,57 +30,6 @@ namespace Ponto4DLL
         bool fim;
         string erro = "";
 
-        // The psec.dat of the application folder, through the database library.
-        class Banco : Secullum.DBA.clsACCESS
-        {
-            public Banco() : base("Data Source=" + Pasta() + "psec.dat;") { }
-
-            static string Pasta()
-            {
-                string c = P4Principal.Caminho ?? "";
-                return c.EndsWith("\\") || c.EndsWith("/") ? c : c + "\\";
-            }
-
-            DbCommand Comando(DbConnection c, string sql, object[] valores)
-            {
-                DbCommand cmd = c.CreateCommand();
-                cmd.CommandText = sql;
-                for (int i = 0; i < valores.Length; i++)
-                {
-                    DbParameter p = cmd.CreateParameter();
-                    p.ParameterName = Parametro(i);
-                    object v = valores[i];
-                    p.Value = v is DateTime ? Valor(v, Secullum.DBA.TiposCampos.DataHora) : v is bool ? Valor(v, Secullum.DBA.TiposCampos.Booleano) : v ?? DBNull.Value;
-                    cmd.Parameters.Add(p);
-                }
-                return cmd;
-            }
-
-            public DataTable Consulta(string sql, params object[] valores)
-            {
-                using (DbConnection c = NovaConexao())
-                {
-                    c.Open();
-                    using (DbCommand cmd = Comando(c, sql, valores))
-                    using (DbDataReader r = cmd.ExecuteReader())
-                    {
-                        DataTable dt = new DataTable();
-                        dt.Load(r);
-                        return dt;
-                    }
-                }
-            }
-
-            public void Executa(string sql, params object[] valores)
-            {
-                using (DbConnection c = NovaConexao())
-                {
-                    c.Open();
-                    using (DbCommand cmd = Comando(c, sql, valores)) cmd.ExecuteNonQuery();
-                }
-            }
-        }
-
         static string Texto(object v) { return v == null || v is DBNull ? "" : v.ToString().Trim(); }
         static bool EhHora(string v) { return Regex.IsMatch(v, @"^\d{1,2}:\d{2}$"); }
 
