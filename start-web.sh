@@ -35,7 +35,9 @@ setsid fastcgi-mono-server4 /applications=/:"$inst/web" /socket=tcp:127.0.0.1:$f
   /logfile="$run/fastcgi.log" /loglevels=Standard > "$run/fastcgi.out" 2>&1 < /dev/null &
 echo $! > "$run/fastcgi.pid"
 
+# Started as root, the workers read the site as the same user (the default "nobody" may not reach the folder).
 cat > "$run/nginx.conf" <<EOF
+$([ "$(id -u)" = 0 ] && echo "user root;")
 worker_processes 1;
 pid $run/nginx.pid;
 error_log $run/nginx-error.log;
