@@ -12,6 +12,8 @@ if [ ! -f "$reg/values.xml" ]; then
   printf '<values>\n<value name="sShortDate"\ntype="string">dd/MM/yyyy</value>\n</values>\n' > "$reg/values.xml"
 fi
 [ -f psec.dat ] || sqlite3 psec.dat < ../db/schema.sql
+# The WCF endpoint on this machine's loopback unless configs already name its address.
+sqlite3 psec.dat "insert into configs (nome, valor) select 'IPServidor', '127.0.0.1' where not exists (select 1 from configs where nome in ('IPServidor', 'IPServidorManual'))"
 # Application.DoEvents, which the device operations call, needs a display under Mono: a virtual one when there is none.
 if [ -z "$DISPLAY" ] && command -v Xvfb >/dev/null; then
   Xvfb :94 -screen 0 640x480x8 >/dev/null 2>&1 &
