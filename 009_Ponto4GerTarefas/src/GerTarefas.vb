@@ -1022,8 +1022,8 @@ Public Class GerTarefas
 
                     bool_inicio = False
 
-                    ' Unlike agenda_tarefas, hora is read as a date and then formatted, and the
-                    ' last run is compared by date only.
+                    ' Unlike agenda_tarefas, hora is read as a date and then formatted; the last
+                    ' run is compared by date only, as there.
                     If CInt(tarefa.Item("tarefa")) = 0 Then
                         'diariamente
                         bool_inicio = (Now.ToString(FORMATO_HORA) = CDate(tarefa.Item("hora")).ToString(FORMATO_HORA))
