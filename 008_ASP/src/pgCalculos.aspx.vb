@@ -104,13 +104,13 @@ Public Class Paginas_pgCalculos
 
     Protected Sub txtPeriodoIni_TextChanged(sender As Object, e As System.EventArgs) Handles txtPeriodoIni.TextChanged
 
-        If txtPeriodoIni.Text.Length = 10 Then Gerais.CorrigeData(txtPeriodoIni)
+        Gerais.CorrigeData(txtPeriodoIni)
 
     End Sub
 
     Protected Sub txtPeriodoFim_TextChanged(sender As Object, e As System.EventArgs) Handles txtPeriodoFim.TextChanged
 
-        If txtPeriodoFim.Text.Length = 10 Then Gerais.CorrigeData(txtPeriodoFim)
+        Gerais.CorrigeData(txtPeriodoFim)
 
     End Sub
 
