@@ -2,7 +2,6 @@ Imports System.IO
 
 Public Enum TipoOrdenacaoBatidas
     Funcionario = 0
-    DataHora = 1
 End Enum
 
 ''' <summary>
@@ -69,11 +68,7 @@ Public Class ExportarBatidas
 
         End Using
 
-        If ordenacao = TipoOrdenacaoBatidas.DataHora Then
-            linhas.Sort(Function(a, b) If(a.Value = b.Value, String.CompareOrdinal(a.Key, b.Key), a.Value.CompareTo(b.Value)))
-        Else
-            linhas.Sort(Function(a, b) If(a.Key = b.Key, a.Value.CompareTo(b.Value), String.CompareOrdinal(a.Key, b.Key)))
-        End If
+        linhas.Sort(Function(a, b) If(a.Key = b.Key, a.Value.CompareTo(b.Value), String.CompareOrdinal(a.Key, b.Key)))
 
         Dim writer As StreamWriter
         Try
