@@ -28,15 +28,8 @@ namespace Ponto4DLL
                 c.Open();
                 using (DbCommand cmd = c.CreateCommand())
                 {
+                    foreach (object v in valores) Adiciona(cmd, Valor(v, TipoDe(v)));
                     cmd.CommandText = sql;
-                    for (int i = 0; i < valores.Length; i++)
-                    {
-                        DbParameter p = cmd.CreateParameter();
-                        p.ParameterName = Parametro(i);
-                        object v = valores[i];
-                        p.Value = v is DateTime ? Valor(v, Secullum.DBA.TiposCampos.DataHora) : v is bool ? Valor(v, Secullum.DBA.TiposCampos.Booleano) : v ?? DBNull.Value;
-                        cmd.Parameters.Add(p);
-                    }
                     cmd.ExecuteNonQuery();
                 }
             }

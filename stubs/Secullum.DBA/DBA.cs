@@ -87,7 +87,7 @@ namespace Secullum.DBA
             }
         }
 
-        static TiposCampos TipoDe(object v)
+        protected static TiposCampos TipoDe(object v)
         {
             if (v is DateTime) return TiposCampos.DataHora;
             if (v is bool) return TiposCampos.Booleano;
@@ -196,7 +196,7 @@ namespace Secullum.DBA
             Inicia(tabela, insert);
         }
 
-        string Adiciona(DbCommand cmd, object valor)
+        protected string Adiciona(DbCommand cmd, object valor)
         {
             DbParameter p = cmd.CreateParameter();
             p.ParameterName = Parametro(cmd.Parameters.Count);
