@@ -2,6 +2,8 @@
 -- Dates are stored as 'yyyy-MM-dd HH:mm:ss', booleans as 0/1, times of day as 'HH:mm' text.
 
 create table configs (nome text primary key, valor text);
+-- Settings that the task service reads as True/False, as a new database holds them.
+insert into configs (nome, valor) values ('ImpNaoArquivoRenomear', 'False'), ('Alocar_Batidas', 'False'), ('ImpArquivoSalvarBatTabelaTemp', 'False');
 
 create table empresas (id integer primary key, nome text, cnpj text);
 create table departamentos (id integer primary key, descricao text);

@@ -77,8 +77,7 @@ Public Class Servico
         If Not executa_tarefas Then Return
         NovoBanco(45)
         File.WriteAllLines(Pasta & "bat.txt", {"000123" & Now.ToString("ddMMyy") & "0805", "999999" & Now.ToString("ddMMyy") & "0900"})
-        Executa("insert into configs values ('HabilitaBacRemoto', 'True'), ('HabilitaAtAuto', 'True'), ('ImpArquivoLayout', '1|6|7|6|13|4|0|0|0|0|ddMMyy|HHmm|0|0||1')," &
-                " ('ImpNaoArquivoRenomear', 'False'), ('Alocar_Batidas', 'False'), ('ImpArquivoSalvarBatTabelaTemp', 'False');" &
+        Executa("insert into configs values ('HabilitaBacRemoto', 'True'), ('HabilitaAtAuto', 'True'), ('ImpArquivoLayout', '1|6|7|6|13|4|0|0|0|0|ddMMyy|HHmm|0|0||1');" &
                 "insert into empresas values (1, 'A', '1'), (2, 'B', '12345678000199');" &
                 "insert into batidas_temporarias (data, hora, cracha, equipamento_id, saida, funcao, nsr, tipo_campo) values ('" & Hoje & "', '13:00', '124', 1, 0, '', '', 0);" &
                 "insert into equipamentos (id, codigo, descricao, tipo, tipo_com) values (1, '01', 'Portaria', 15, 2), (2, '02', 'Fabrica', 3, 0);" &
@@ -111,49 +110,49 @@ Public Class GerTarefasTests
         Return Servico.Valor("select resultado from agenda_tarefas where id = " & id)
     End Function
 
-    <Fact> Sub StopEndsTheWorkers()
+    <Fact> Sub PararEncerraAsThreadsDeTrabalho()
         Assert.All(servico.Threads, Sub(t) Assert.False(t.IsAlive))
     End Sub
 
-    <Fact> Sub EmployeeImportRecordsItsResult()
+    <Fact> Sub ImportacaoDeFuncionariosGravaSeuResultado()
         Assert.Equal("OK", Resultado(1))
         Assert.Equal(Date.Today, CDate(Servico.Valor("select ultima_execucao from agenda_tarefas where id = 1")).Date)
     End Sub
 
-    <Fact> Sub ExportWritesThePunchesOfThePeriod()
+    <Fact> Sub ExportacaoEscreveAsBatidasDoPeriodo()
         Assert.Equal("OK", Resultado(2))
         Dim d As String = Date.Today.ToString("ddMMyyyy")
         ' Ordered by employee; the kept punch of the second employee may or may not be in yet.
         Assert.Equal({"000123" & d & "0800", "000123" & d & "1200"}, File.ReadAllLines(Servico.Pasta & "exp.txt").Take(2))
     End Sub
 
-    <Fact> Sub AutomaticUpdateLogsTheRefusal()
+    <Fact> Sub AtualizacaoAutomaticaRegistraARecusa()
         Assert.Equal(RECUSA, Resultado(3))
         Assert.Contains("Retorno: " & RECUSA, Servico.Log())
     End Sub
 
-    <Fact> Sub PunchFileImportStoresPunchesAndRejects()
+    <Fact> Sub ImportacaoDeArquivoGravaBatidasERejeitados()
         Assert.Equal("OK", Resultado(4))
         Assert.Equal("08:05", Servico.Valor("select saida1 from batidas where funcionario_id = 1"))
         Assert.Contains("999999", File.ReadAllText(Servico.Pasta & "Rejeitados.txt"))
         Assert.True(File.Exists(Servico.Pasta & "bat.imp"))
     End Sub
 
-    <Fact> Sub BackupCopiesTheDatabaseAndLogsTheRemoteRefusal()
+    <Fact> Sub BackupCopiaOBancoERegistraARecusaRemota()
         Assert.Equal("SQLite format 3", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Servico.Pasta & "copia.dat"), 0, 15))
         Assert.Equal(RECUSA, Resultado(5))
         Assert.Contains("Retorno:" & RECUSA, Servico.Log())
         Assert.Equal("True", Servico.Valor("select valor from configs where nome = 'BackupErro'"))
     End Sub
 
-    <Fact> Sub ScheduledCommunicationRecordsEachResult()
+    <Fact> Sub ComunicacaoAgendadaGravaCadaResultado()
         Assert.Equal("OK", Servico.Valor("select resultado from agenda_comunicacao where id = 1"))
         Assert.Equal("Função não suportada em comunicação USB", Servico.Valor("select resultado from agenda_comunicacao where id = 2"))
         Assert.Contains("Comunicação agendada para equipamento: 02 - Fabrica", Servico.Log())
         Assert.NotEqual("", Servico.Valor("select ultima_execucao from agenda_comunicacao where id = 2"))
     End Sub
 
-    <Fact> Sub IntegrationImportsTheKeptPunches()
+    <Fact> Sub IntegracaoImportaAsBatidasGuardadas()
         Assert.Equal("13:00", Servico.Valor("select entrada1 from batidas where funcionario_id = 2"))
         Assert.Equal("0", Servico.Valor("select count(*) from batidas_temporarias"))
     End Sub
@@ -162,16 +161,15 @@ End Class
 
 <Collection("Servico")>
 Public Class ReconexaoTests
-    <Fact> Sub ReconnectsWhenTheDatabaseComesBack()
+    <Fact> Sub ReconectaQuandoOBancoDeDadosVolta()
         ' Without the integration the task and communication passes meet the missing database together.
         Servico.NovoBanco(10)
-        Servico.Executa("delete from configs")
+        Servico.Executa("delete from configs where nome = 'LegislacaoSistema'")
         Dim s As GerTarefas = New Servico(False).Inicia()
         File.Move(Servico.Pasta & "psec.dat", Servico.Pasta & "psec.off")
         Servico.Espera(Function() Servico.Log().Contains("Reconexão com o banco de dados"), 40)
         File.Copy(Servico.Pasta & "psec.off", Servico.Pasta & "psec.dat", True)
-        Servico.Executa("insert into configs values ('LegislacaoSistema', '0');" &
-                        "insert into agenda_tarefas (id, data, hora, tipo_momento, tipo_tarefa) values (1, '" & Servico.Hoje & "', '" & Now.ToString("HH:mm") & "', 0, 0)")
+        Servico.Executa("insert into agenda_tarefas (id, data, hora, tipo_momento, tipo_tarefa) values (1, '" & Servico.Hoje & "', '" & Now.ToString("HH:mm") & "', 0, 0)")
         Servico.Espera(Function() Servico.Valor("select resultado from agenda_tarefas where id = 1") <> "", 30)
         Servico.Para(s)
         Assert.Contains("conectado ao banco de dados", Servico.Log())
