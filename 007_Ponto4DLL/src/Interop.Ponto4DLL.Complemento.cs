@@ -27,7 +27,7 @@ namespace Ponto4DLL
     {
     }
 
-    [ComImport, Guid("79589562-54B1-4287-8C75-48B2E52B3DFA"), CoClass(typeof(Integracao))]
+    [ComImport, Guid("79589562-54B1-4287-8C75-48B2E52B3DFA")]
     public interface clsINTEGRACAO : _clsINTEGRACAO
     {
     }
@@ -37,12 +37,12 @@ namespace Ponto4DLL
     {
     }
 
-    [ComImport, Guid("14BDB676-D089-437B-BE01-D0970190D1E4"), CoClass(typeof(IpResolve))]
+    [ComImport, Guid("14BDB676-D089-437B-BE01-D0970190D1E4")]
     public interface clsIP_RESOLVE : _clsIP_RESOLVE
     {
     }
 
-    [ComImport, Guid("DDFFBF5B-C17B-4BE3-9A8E-874104648F35"), CoClass(typeof(AbonosParciais))]
+    [ComImport, Guid("DDFFBF5B-C17B-4BE3-9A8E-874104648F35")]
     public interface clsABONOS_PARCIAIS : _clsABONOS_PARCIAIS
     {
     }
