@@ -130,7 +130,7 @@ Partial Class Paginas_pgAbonosParciais
 
         'Verifica se o funcionário pode lançar ajuste sem aprovação
         Dim auto As Boolean = False
-        Using dt As DataTable = bd2.RetornaTabela("select web_auto_aceitar from funcionarios where id = " & idFunc)
+        Using dt As DataTable = bd2.RetornaTabela("select web_auto_aceitar from funcionarios where id = " & Session("UsuarioID"))
             If dt.Rows.Count > 0 Then
                 auto = CBool(dt.Rows(0).Item("web_auto_aceitar"))
             End If

@@ -57,7 +57,7 @@ Public Class SolicitacoesTests
 
     <Fact>
     Public Sub AbonosParciais_PedidoOuAbonoDoFuncionarioQueAceitaSozinho()
-        Sql("insert or replace into justificativas (id, nome) values (1, 'FERIAS'); update funcionarios set web_data_fechamento = '2026-01-05 00:00:00', web_auto_aceitar = (id = 2);")
+        Sql("insert or replace into justificativas (id, nome) values (1, 'FERIAS'); update funcionarios set web_data_fechamento = '2026-01-05 00:00:00', web_auto_aceitar = 0;")
         Dim n = Abre("pgAbonosParciais.aspx")
         Assert.Equal({"Abono Parcial", "Ajuste Parcial Negativo"}, n.Opcoes("cboTipo"))
         Dim salva = Function(func As String, data As String, ini As String, j As String, tipo As String) Resposta(n, "lnkSalvar", "cboFuncionario", func, "txtData", data, "txtHoraIni", ini, "txtHoraFim", "10:00", "txtJustificativa", j, "cboTipo", tipo, "txtObservacao", "")
@@ -67,6 +67,8 @@ Public Class SolicitacoesTests
 
         Assert.Equal("Solicitação de ajuste parcial enviada com êxito", salva("1", "06/01/2026", "08:00", "FERIAS", "Abono Parcial"))
         salva("3", "07/01/2026", "09:00", "NOVA", "Ajuste Parcial Negativo")
+        ' Whether it is accepted at once is the setting of the user who posts it.
+        Sql("update funcionarios set web_auto_aceitar = 1 where id = 1;")
         Assert.Equal("Ajuste parcial incluído com êxito", salva("2", "08/01/2026", "09:30", "FERIAS", "Ajuste Parcial Negativo"))
         Assert.Equal("1|1|08:00|10:00|FERIAS|1;3|2|09:00|10:00|NOVA|1",
                      Sql("select funcionario_id, tipo, entrada1, saida1, ajuste, solicitante_id from web_acoes where tipo in (1, 2) and data < '2026-02-01' order by id;"))
