@@ -1,8 +1,19 @@
 // Stands in for the Henry 7x SDK (Kernel7x): a plain simulated time clock per card, with the members and events that
-// the online service uses. A test (or any caller) drives it with the Simula* methods: readings, offline records, status.
+// the online service uses. Each clock is driven through plain files in the folder "Kernel7x" beside this library (in the
+// install folder), named h7xNNN (NNN: the code of a serial clock with three digits; the address of a TCP/IP clock):
+//   h7xNNN.on    readings held to the clock, one a line: "card exit function denied master keypad turnstile type"
+//   h7xNNN.off   records taken offline, one a line: "dd/MM/yyyy HH:mm card exit function denied master keypad turnstile type"
+//                (after the card the fields are numbers, 0 when left out: exit, denied, master, keypad (the reading came
+//                from the keypad or the fingerprint reader) and turnstile (it did not turn) are 1 for yes; function is the
+//                key's number, 0 for none)
+//   h7xNNN.down  while this file exists the clock does not answer
+//   h7xNNN.log   what the clock was sent: replies, date and time, lists, fingerprints, employer and employees
+// The lines of .on and .off are taken from the files as the clock reads them.
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
+using System.Linq;
 using System.Text;
 using System.Threading;
 
@@ -29,6 +40,7 @@ namespace Kernel7x
         public DateTime Data;
         public bool Saida;
         public byte Funcao = 255;
+        public byte Tipo;
         public bool Master;
         public bool Negado;
         public SFlagRegistro Flag;
@@ -46,19 +58,14 @@ namespace Kernel7x
     /// <summary>The state of one simulated clock (one card of the kernel).</summary>
     public class Equipamento
     {
-        public string Codigo, Porta;
-        public bool Conectado;
-        public DateTime DataHora;
-        public SAcessoOnline UltimaResposta;
-        public string UltimaMensagem;
+        public string Nome;
+        public bool Ligado, Conectado;
         public Registro Leitura;
         public readonly List<Registro> Registros = new List<Registro>();
         public readonly List<Registro> Pacote = new List<Registro>();
         public readonly List<string> Pendentes = new List<string>();
-        public readonly Dictionary<string, List<string>> Enviados = new Dictionary<string, List<string>>();
         public readonly List<Digital> Digitais = new List<Digital>();
         public readonly Dictionary<string, string[]> Usuarios = new Dictionary<string, string[]>();
-        public string Empregador;
         public int UltimoErro;
         int lidos;
         internal bool Lista(out Digital d) { d = lidos < Digitais.Count ? Digitais[lidos++] : null; return d != null; }
@@ -73,30 +80,97 @@ namespace Kernel7x
         public event OnStatusEventHandler OnStatus;
         public event OnColetaEventosEventHandler OnColetaEventos;
 
+        static readonly string pasta = Path.Combine(Path.GetDirectoryName(typeof(Alternativo).Assembly.Location), "Kernel7x");
         readonly Dictionary<int, Equipamento> cards = new Dictionary<int, Equipamento>();
-        readonly List<string> templatesCarregados = new List<string>();
         int proximo = 1;
+        Thread vigia;
 
         public Equipamento Equipamento(int thread) { lock (cards) return cards.TryGetValue(thread, out Equipamento e) ? e : null; }
-        public List<string> TemplatesCarregados { get { return templatesCarregados; } }
 
-        int Adiciona(string codigo, string porta)
+        int Adiciona(string nome)
         {
-            lock (cards) { cards[proximo] = new Equipamento { Codigo = codigo, Porta = porta }; return proximo++; }
+            Directory.CreateDirectory(pasta);
+            lock (cards)
+            {
+                cards[proximo] = new Equipamento { Nome = "h7x" + nome };
+                if (vigia == null) { vigia = new Thread(Vigia) { IsBackground = true }; vigia.Start(); }
+                return proximo++;
+            }
         }
 
-        public int AdicionaCardSerial(object codigo, string porta, int baud, bool fullDuplex, int modo) { return Adiciona(Convert.ToString(codigo), porta); }
-        public int AdicionaCardSerial485(object codigo, string porta, int baud, bool fullDuplex, int modo) { return Adiciona(Convert.ToString(codigo), porta); }
-        public int AdicionaCardTcpIp(string ip, string porta, int timeout, bool fullDuplex, int modo) { return Adiciona("", ip); }
-        public int AdicionaCardGPRS(bool fullDuplex, int timeout, int porta) { return Adiciona("", "GPRS"); }
+        static string Codigo(object codigo) { return int.TryParse(Convert.ToString(codigo), out int n) ? n.ToString("000") : Convert.ToString(codigo); }
 
-        /// <summary>The clock answers at once: it reports itself connected (status 0) or disconnected (1).</summary>
+        public int AdicionaCardSerial(object codigo, string porta, int baud, bool fullDuplex, int modo) { return Adiciona(Codigo(codigo)); }
+        public int AdicionaCardSerial485(object codigo, string porta, int baud, bool fullDuplex, int modo) { return Adiciona(Codigo(codigo)); }
+        public int AdicionaCardTcpIp(string ip, string porta, int timeout, bool fullDuplex, int modo) { return Adiciona(ip); }
+        public int AdicionaCardGPRS(bool fullDuplex, int timeout, int porta) { return Adiciona("GPRS"); }
+
+        /// <summary>The kernel starts (or stops) talking to the clock; its status comes with the next look at its files.</summary>
         public void SetConectado(int thread, bool conectado)
         {
             Equipamento e = Equipamento(thread);
-            if (e == null) return;
-            e.Conectado = conectado;
-            ThreadPool.QueueUserWorkItem(_ => { Thread.Sleep(200); if (Equipamento(thread) == e) OnStatus?.Invoke(thread, 0, conectado ? 0 : 1); });
+            if (e != null) e.Ligado = conectado;
+        }
+
+        string Arquivo(Equipamento e, string tipo) { return Path.Combine(pasta, e.Nome + "." + tipo); }
+
+        bool Responde(Equipamento e) { return e.Ligado && !File.Exists(Arquivo(e, "down")); }
+
+        void Registra(Equipamento e, string texto) { lock (e) File.AppendAllText(Arquivo(e, "log"), texto + Environment.NewLine); }
+
+        /// <summary>Takes the lines that are not blank out of the file.</summary>
+        string[] TiraLinhas(Equipamento e, string tipo)
+        {
+            string f = Arquivo(e, tipo);
+            if (!File.Exists(f)) return new string[0];
+            string[] linhas = File.ReadAllLines(f).Where(l => l.Trim() != "").ToArray();
+            if (linhas.Length > 0) File.WriteAllText(f, "");
+            return linhas;
+        }
+
+        /// <summary>A line of .on (inicio 0, taken now) or of .off (inicio 2, after its date and time).</summary>
+        static Registro Le(string linha, int inicio)
+        {
+            string[] c = linha.Split((char[])null, StringSplitOptions.RemoveEmptyEntries);
+            Func<int, int> n = i => c.Length > inicio + i ? int.Parse(c[inicio + i]) : 0;
+            return new Registro
+            {
+                Data = inicio == 0 ? DateTime.Now : DateTime.ParseExact(c[0] + " " + c[1], "dd/MM/yyyy HH:mm", CultureInfo.InvariantCulture),
+                Matricula = c[inicio], Saida = n(1) == 1, Funcao = (byte)(n(2) == 0 ? 255 : n(2) - 1), Negado = n(3) == 1, Master = n(4) == 1,
+                Fonte = (SFonteEntrada)n(5), Flag = (SFlagRegistro)n(6), Tipo = (byte)n(7)
+            };
+        }
+
+        /// <summary>Looks at each clock's files a few times a second: status changes, readings and offline records.</summary>
+        void Vigia()
+        {
+            while (true)
+            {
+                Thread.Sleep(300);
+                List<KeyValuePair<int, Equipamento>> lista;
+                lock (cards)
+                {
+                    if (cards.Count == 0) { vigia = null; return; }
+                    lista = cards.ToList();
+                }
+                foreach (var c in lista)
+                {
+                    Equipamento e = c.Value;
+                    if (Equipamento(c.Key) != e) continue;
+                    bool responde = Responde(e);
+                    if (responde != e.Conectado) { e.Conectado = responde; OnStatus?.Invoke(c.Key, 0, responde ? 0 : 1); }
+                    if (!responde) continue;
+                    foreach (string linha in TiraLinhas(e, "on"))
+                    {
+                        e.Leitura = Le(linha, 0);
+                        OnRegistro?.Invoke(c.Key);
+                    }
+                    string[] offline = TiraLinhas(e, "off");
+                    if (offline.Length == 0) continue;
+                    e.Registros.AddRange(offline.Select(l => Le(l, 2)));
+                    OnExistOff?.Invoke(c.Key, e.Registros.Count, 0);
+                }
+            }
         }
 
         public bool RemoveCard(int thread) { lock (cards) return cards.Remove(thread); }
@@ -106,46 +180,23 @@ namespace Kernel7x
         Equipamento Ok(int thread)
         {
             Equipamento e = Equipamento(thread);
-            if (e != null) e.UltimoErro = e.Conectado ? 0 : 6;
-            return e != null && e.Conectado ? e : null;
+            bool responde = e != null && Responde(e);
+            if (e != null) e.UltimoErro = responde ? 0 : 6;
+            return responde ? e : null;
         }
 
-        // Simulated readings ------------------------------------------------------------------------------------------
-        /// <summary>A card or fingerprint is read online: OnRegistro is raised and the clock shows the server's reply.</summary>
-        public void SimulaRegistroOnline(int thread, Registro r)
-        {
-            Equipamento(thread).Leitura = r;
-            OnRegistro?.Invoke(thread);
-        }
-
-        /// <summary>The clock holds punches taken offline and tells the kernel (OnExistOff).</summary>
-        public void SimulaRegistrosOffline(int thread, params Registro[] regs)
-        {
-            Equipamento e = Equipamento(thread);
-            e.Registros.AddRange(regs);
-            OnExistOff?.Invoke(thread, e.Registros.Count, 0);
-        }
-
-        public void SimulaStatus(int thread, int status)
-        {
-            Equipamento e = Equipamento(thread);
-            e.Conectado = status == 0;
-            OnStatus?.Invoke(thread, 0, status);
-        }
-
+        // Readings ------------------------------------------------------------------------------------------------------
         public void RegistroOn(int thread, ref byte tipo, ref byte funcao, ref string matricula, ref DateTime data, ref SFlagRegistro flag,
                                ref bool saida, ref bool master, ref bool batimento, ref bool negado, ref SFonteEntrada fonte, ref STipoNegado tipoNegado)
         {
             Registro r = Equipamento(thread).Leitura;
-            tipo = 0; funcao = r.Funcao; matricula = r.Matricula; data = r.Data; flag = r.Flag; saida = r.Saida;
+            tipo = r.Tipo; funcao = r.Funcao; matricula = r.Matricula; data = r.Data; flag = r.Flag; saida = r.Saida;
             master = r.Master; batimento = false; negado = r.Negado; fonte = r.Fonte; tipoNegado = STipoNegado.NegadoNenhum;
         }
 
         public void RespostaOn(int thread, SAcessoOnline resposta, string mensagem, int tempo)
         {
-            Equipamento e = Equipamento(thread);
-            e.UltimaResposta = resposta;
-            e.UltimaMensagem = mensagem;
+            Registra(Equipamento(thread), "RespostaOn " + resposta + " " + mensagem);
         }
 
         // Offline records, in packets of up to 100 ---------------------------------------------------------------------
@@ -170,7 +221,7 @@ namespace Kernel7x
             Registro r = e.Pacote[0];
             e.Pacote.RemoveAt(0);
             e.Pacote.Add(r);
-            tipo = 0; funcao = r.Funcao; matricula = r.Matricula; data = r.Data; flag = r.Flag; saida = r.Saida;
+            tipo = r.Tipo; funcao = r.Funcao; matricula = r.Matricula; data = r.Data; flag = r.Flag; saida = r.Saida;
             master = r.Master; batimento = false; negado = r.Negado; fonte = r.Fonte; tipoNegado = STipoNegado.NegadoNenhum;
         }
 
@@ -183,7 +234,7 @@ namespace Kernel7x
             return true;
         }
 
-        // Lists sent to the clock: each Add_* queues a line, each Envia* stores the queued lines under its name ----------
+        // Lists sent to the clock: each Add_* queues a line, each Envia* sends the queued lines of its list ----------------
         public void BeginLargeTransfer(int thread) { }
         public void EndLargeTransfer(int thread) { }
 
@@ -199,13 +250,18 @@ namespace Kernel7x
             if (e == null) return false;
             lock (e)
             {
-                e.Enviados[lista] = e.Pendentes.FindAll(l => l.StartsWith(lista + ":")).ConvertAll(l => l.Substring(lista.Length + 1));
+                foreach (string l in e.Pendentes.FindAll(l => l.StartsWith(lista + ":"))) Registra(e, l);
                 e.Pendentes.RemoveAll(l => l.StartsWith(lista + ":"));
             }
             return true;
         }
 
-        public bool EnviaDataHora(int thread, DateTime data) { Equipamento e = Ok(thread); if (e != null) e.DataHora = data; return e != null; }
+        public bool EnviaDataHora(int thread, DateTime data)
+        {
+            Equipamento e = Ok(thread);
+            if (e != null) Registra(e, "EnviaDataHora " + data.ToString("dd/MM/yyyy HH:mm:ss"));
+            return e != null;
+        }
 
         public void Add_ItemAcesso(int thread, string matricula, int horario, SAcessoOffline limitacao, DateTime inicio, DateTime fim, bool validade,
                                    bool a, bool b, bool c, bool digital, bool master, bool visitante)
@@ -232,8 +288,10 @@ namespace Kernel7x
         public bool EnviaFuncoes(int thread) { return Envia(thread, "funcoes"); }
 
         // Biometric module ----------------------------------------------------------------------------------------------
-        public void Bio_DropTemplates() { lock (templatesCarregados) templatesCarregados.Clear(); }
-        public bool Bio_CarregaTemplate(string template) { lock (templatesCarregados) templatesCarregados.Add(template); return true; }
+        // The templates that the kernel checks the clocks' readings against: each clock's log names their users.
+        void RegistraTodos(string texto) { List<Equipamento> l; lock (cards) l = cards.Values.ToList(); foreach (Equipamento e in l) Registra(e, texto); }
+        public void Bio_DropTemplates() { RegistraTodos("Bio_DropTemplates"); }
+        public bool Bio_CarregaTemplate(string template) { RegistraTodos("Bio_CarregaTemplate " + string.Join("|", template.Split('|').Take(2))); return true; }
 
         public int Bio_UsuariosQuant(int thread) { Equipamento e = Ok(thread); return e == null ? 0 : e.Digitais.Count; }
         public int Bio_UsuariosQuantLivre(int thread) { Equipamento e = Ok(thread); return e == null ? 0 : 1000 - e.Digitais.Count; }
@@ -272,6 +330,7 @@ namespace Kernel7x
             string[] p = template.Split(new[] { '|' }, 3);
             if (p.Length < 3) { e.UltimoErro = 305; return false; }
             e.Digitais.Add(new Digital { Codigo = p[0], Matricula = p[0], Master = p[1] == "1", Template = p[2], Dedo = (byte)e.Digitais.FindAll(d => d.Codigo == p[0]).Count });
+            Registra(e, "Bio_EnvTemplate " + p[0] + "|" + p[1]);
             return true;
         }
 
@@ -279,7 +338,7 @@ namespace Kernel7x
         public bool EnviaDadosEmpregador(int thread, string razao, string local, string documento, string cei, SIdEmpregador tipo)
         {
             Equipamento e = Ok(thread);
-            if (e != null) e.Empregador = string.Join(";", razao, local, documento, cei, (int)tipo);
+            if (e != null) Registra(e, "EnviaDadosEmpregador " + string.Join(";", razao, local, documento, cei, (int)tipo));
             return e != null;
         }
 
@@ -298,6 +357,7 @@ namespace Kernel7x
                 if (operacao == SOperacaoUsuarioEquipamento.UsuarioEquip_INCLUIR && existe) { e.UltimoErro = 20; return false; }
                 e.Usuarios[pis] = new[] { matriculas, pis, nome, digital ? "1" : "0" };
             }
+            Registra(e, "EnviaUsuarioEquipamento " + operacao + " " + string.Join(";", matriculas, pis, nome, digital));
             return true;
         }
 

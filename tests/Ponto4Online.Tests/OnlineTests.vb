@@ -95,35 +95,28 @@ Public Class OnlineTests
 
     <Fact>
     Public Sub RegistroOnlineLiberadoGravadoENegadoRegistrado()
-        Dim th = s.ThreadDe("1")
-        Dim agora = Now
-        s.Kernel.SimulaRegistroOnline(th, New Registro With {.Matricula = "123", .Data = agora})
-        Assert.Equal(SAcessoOnline.AcessoOnline_LIBERADO, s.Kernel.Equipamento(th).UltimaResposta)
-        Assert.Equal("Maria da Silva  Entrada " & agora.ToString("HH:mm") & "   ", s.Kernel.Equipamento(th).UltimaMensagem)
-
-        s.Kernel.SimulaRegistroOnline(th, New Registro With {.Matricula = "777", .Data = agora, .Saida = True})
-        Assert.Equal(SAcessoOnline.AcessoOnline_NEGADO, s.Kernel.Equipamento(th).UltimaResposta)
+        s.Relogio1("on", "123 0", "777 1")
+        Assert.True(Servico.Espera(Function() s.Log1().Contains("RespostaOn AcessoOnline_NEGADO"), 10), s.Log1())
+        Dim liberado = Text.RegularExpressions.Regex.Match(s.Log1(), "RespostaOn AcessoOnline_LIBERADO Maria da Silva  Entrada (\d\d:\d\d)   \n(.|\n)*RespostaOn AcessoOnline_NEGADO ")
+        Assert.True(liberado.Success, s.Log1())
         Dim negado = s.Consulta("select motivo, equipamento_id, saida from acessos_negados where n_identificador = '777'")
         Assert.Equal({"Bloqueado", "1", "True"}, negado.Rows.Cast(Of DataRow).Single.ItemArray.Select(Function(v) v.ToString))
 
-        Assert.True(Servico.Espera(Function() s.Consulta("select id from batidas where funcionario_id = 1 and entrada1 = '" & agora.ToString("HH:mm") & "'").Rows.Count = 1, 15))
+        Assert.True(Servico.Espera(Function() s.Consulta("select id from batidas where funcionario_id = 1 and entrada1 = '" & liberado.Groups(1).Value & "'").Rows.Count = 1, 15))
     End Sub
 
     <Fact>
     Public Sub RegistrosOfflineGravadosENoArquivo()
-        s.Kernel.SimulaRegistrosOffline(s.ThreadDe("1"),
-            New Registro With {.Matricula = "123", .Data = #1/5/2026 7:58:00 AM#},
-            New Registro With {.Matricula = "123", .Data = #1/5/2026 12:01:00 PM#, .Saida = True},
-            New Registro With {.Matricula = "123", .Data = #1/5/2026 12:30:00 PM#, .Negado = True})
-        Assert.Empty(s.Relogio("1").Registros)
+        s.Relogio1("off", "05/01/2026 07:58 123", "05/01/2026 12:01 123 1", "05/01/2026 12:30 123 0 0 1")
         Dim dia = Function() String.Join(" ", s.Consulta("select entrada1, saida1, entrada2 from batidas where funcionario_id = 1 and data like '2026-01-05%'").Rows.Cast(Of DataRow).Select(Function(b) String.Join(",", b.ItemArray)))
         Assert.True(Servico.Espera(Function() dia() = "07:58,12:01,", 15), dia())
+        Assert.Empty(s.Relogio("1").Registros)
         Assert.Contains("00000000000000000123 05/01/2026 07:58 E 001 000", File.ReadAllText(Directory.GetFiles(s.Pasta & "Batidas").Single))
     End Sub
 
     <Fact>
     Public Sub DigitaisCarregadasNoRelogio()
-        Assert.True(Servico.Espera(Function() s.Kernel.TemplatesCarregados.Contains("123|0|ABC"), 15))
+        Assert.True(Servico.Espera(Function() s.Log1().Contains("Bio_CarregaTemplate 123|0"), 15))
     End Sub
 
     <Fact>
@@ -144,13 +137,12 @@ Public Class OnlineTests
 
     <Fact>
     Public Sub AvisoPorEmailQuandoORelogioNaoComunica()
-        Dim th = s.ThreadDe("1")
-        s.Kernel.SimulaStatus(th, 1)
+        s.Relogio1("down")
         Try
             Dim corpo = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("O equipamento 1 não está comunicando."))
             Assert.True(Servico.Espera(Function() s.Emails.Any(Function(m) m.Contains("To: rh@exemplo.com.br") AndAlso m.Contains(corpo)), 10))
         Finally
-            s.Kernel.SimulaStatus(th, 0)
+            File.Delete(s.Pasta & "Kernel7x/h7x001.down")
         End Try
     End Sub
 
@@ -160,24 +152,24 @@ Public Class OnlineTests
                      Assert.False(r.Resultado.Erro, r.Resultado.Mensagem)
                  End Sub
         ok(Chama(Sub(c) c.IniciarEnviarDataHora("1")))
-        Assert.InRange(s.Relogio("1").DataHora, Now.AddMinutes(-1), Now)
+        Assert.Contains("EnviaDataHora " & Now.ToString("dd/MM/yyyy HH:"), s.Log1())
 
         ok(Chama(Sub(c) c.IniciarEnviarListaAcesso("1",
             Tabela("pessoas", "matricula,horario,verificar_digital,validade_inicio,validade_fim,master,visitante", {"123", 999, False, Date.MinValue, Date.MinValue, False, False}),
             Tabela("horarios", "periodos", {"1"}),
             Tabela("periodos", "horario,tolerancia,domingo,segunda,terca,quarta,quinta,sexta,sabado,feriado", {#8:00:00 AM#, 5, False, True, True, True, True, True, False, False}))))
-        Assert.Equal({"123;0;AcessoOnline_LIMITACAO_LIVRE;False;False;False;False"}, s.Relogio("1").Enviados("acesso"))
-        Assert.Equal({"08:00;5;False;True;True;True;True;True;False;False"}, s.Relogio("1").Enviados("periodos"))
-        Assert.Equal({"1"}, s.Relogio("1").Enviados("horarios"))
+        Assert.Contains("acesso:123;0;AcessoOnline_LIMITACAO_LIVRE;False;False;False;False", s.Log1())
+        Assert.Contains("periodos:08:00;5;False;True;True;True;True;True;False;False", s.Log1())
+        Assert.Contains("horarios:1", s.Log1())
 
         ok(Chama(Sub(c) c.IniciarEnviarSirenes("1", Tabela("sirenes", "horario,tempo,domingo,segunda,terca,quarta,quinta,sexta,sabado,feriado", {#12:00:00 PM#, 3, False, True, True, True, True, True, False, False}))))
-        Assert.Equal({"12:00;3;False;True;True;True;True;True;False;False"}, s.Relogio("1").Enviados("sirenes"))
+        Assert.Contains("sirenes:12:00;3;False;True;True;True;True;True;False;False", s.Log1())
         ok(Chama(Sub(c) c.IniciarEnviarFeriados("1", Tabela("feriados", "data", {#12/25/2026#}))))
-        Assert.Equal({"2026-12-25"}, s.Relogio("1").Enviados("feriados"))
+        Assert.Contains("feriados:2026-12-25", s.Log1())
         ok(Chama(Sub(c) c.IniciarEnviarMensagensEspecificas("1", Tabela("mensagens", "tempo,linha1,linha2,matriculas,data,todos_dias", {5, "Bom dia", "Maria", "123", #12/25/2026#, False}))))
-        Assert.Equal({"5;Bom dia;Maria;123;2026-12-25;False"}, s.Relogio("1").Enviados("mensagens"))
+        Assert.Contains("mensagens:5;Bom dia;Maria;123;2026-12-25;False", s.Log1())
         ok(Chama(Sub(c) c.IniciarEnviarFuncoes("1", Tabela("funcoes", "ativar,liberar_acesso,mensagem,tempo", {True, True, "Almoco", 3}))))
-        Assert.Equal({"True;True;Almoco;3"}, s.Relogio("1").Enviados("funcoes"))
+        Assert.Contains("funcoes:True;True;Almoco;3", s.Log1())
 
         Dim digitais = Tabela("digitais", "n_identificador,template_codigo,master", {"123", "123", False})
         digitais.Columns.Add("template", GetType(Byte()))
@@ -194,11 +186,11 @@ Public Class OnlineTests
         ok(Chama(Sub(c) c.IniciarApagarTodasDigitais("1")))
 
         ok(Chama(Sub(c) c.IniciarEnviarEmpregadorOrion6("1", Tabela("empregador", "razao_social,local,documento,cei,tipo", {"Empresa", "Matriz", "12345678000199", "", 0}))))
-        Assert.Equal("Empresa;Matriz;12345678000199;;0", s.Relogio("1").Empregador)
+        Assert.Contains("EnviaDadosEmpregador Empresa;Matriz;12345678000199;;0", s.Log1())
         Dim envio = Chama(Sub(c) c.IniciarEnviarFuncionariosOrion6("1", Tabela("funcionarios", "matriculas,nome,pis,verificar_digital,operacao", {"123", "Maria", "012345678901", False, "I"})))
         ok(envio)
         Assert.Equal("012345678901", envio.Linhas.Single()("pis"))
-        Assert.Equal("Maria", s.Relogio("1").Usuarios("012345678901")(2))
+        Assert.Contains("EnviaUsuarioEquipamento UsuarioEquip_INCLUIR 123;012345678901;Maria;False", s.Log1())
 
         s.Relogio("1").Registros.Add(New Registro With {.Matricula = "012345678901", .Data = #3/5/2026 8:15:00 AM#})
         Dim afd = Chama(Sub(c) c.IniciarReceberRegistrosOrion6("1", Nothing))

@@ -17,7 +17,7 @@ Public Class Servico
         If Microsoft.Win32.Registry.GetValue("HKEY_USERS\.DEFAULT\Control Panel\International", "sShortDate", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_USERS\.DEFAULT\Control Panel\International", "sShortDate", "dd/MM/yyyy")
         End If
-        For Each d In {"LogComunicacao", "Batidas", "h7x"}
+        For Each d In {"LogComunicacao", "Batidas", "h7x", "Kernel7x"}
             If Directory.Exists(Pasta & d) Then Directory.Delete(Pasta & d, True)
         Next
         File.Delete(Pasta & "psec.dat")
@@ -67,6 +67,16 @@ Public Class Servico
             If Campo(eq, "Codigo").ToString = codigo Then Return Kernel.Equipamento(CInt(Campo(eq, "ThreadIndex")))
         Next
         Return Nothing
+    End Function
+
+    ' Appends lines to a file of the clock with code 1 (the clock takes .on and .off lines as it reads them).
+    Public Sub Relogio1(tipo As String, ParamArray linhas() As String)
+        File.AppendAllLines(Pasta & "Kernel7x/h7x001." & tipo, linhas)
+    End Sub
+
+    ' What the clock with code 1 was sent.
+    Public Function Log1() As String
+        Return If(File.Exists(Pasta & "Kernel7x/h7x001.log"), File.ReadAllText(Pasta & "Kernel7x/h7x001.log"), "")
     End Function
 
     Public Function ThreadDe(codigo As String) As Integer
