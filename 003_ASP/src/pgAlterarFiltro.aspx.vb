@@ -17,6 +17,12 @@ Partial Public Class Paginas_pgAlterarFiltro
         End Get
     End Property
 
+    Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+        ' Mono sends an updResposta that updates by itself apart from updPagina and then blanks it with
+        ' updPagina's copy: updated only with updPagina, it is written into it.
+        updResposta.UpdateMode = UpdatePanelUpdateMode.Conditional
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not Session("SELTEVIO_FMM") Then
             Response.Redirect("~/Paginas/pgCalculos.aspx")

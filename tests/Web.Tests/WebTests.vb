@@ -62,6 +62,8 @@ End Class
 Public Class Navegador
     Public ReadOnly Cookies As New CookieContainer()
     Public Status As Integer, Destino As String, Html As String, Endereco As String
+    ''' <summary>Posts as the page's script manager does a partial update; the answer is its list of panels.</summary>
+    Public Parcial As Boolean
 
     Public Sub Abre(url As String, Optional campos As Dictionary(Of String, String) = Nothing)
         Dim req = CType(WebRequest.Create(url), HttpWebRequest)
@@ -71,6 +73,7 @@ Public Class Navegador
         If campos IsNot Nothing Then
             req.Method = "POST"
             req.ContentType = "application/x-www-form-urlencoded"
+            If Parcial Then req.Headers("X-MicrosoftAjax") = "Delta=true"
             Dim corpo = Encoding.UTF8.GetBytes(String.Join("&", campos.Select(Function(c) Uri.EscapeDataString(c.Key) & "=" & Uri.EscapeDataString(c.Value))))
             Using s = req.GetRequestStream() : s.Write(corpo, 0, corpo.Length) : End Using
         End If
@@ -104,6 +107,10 @@ Public Class Navegador
         Next
         d("__EVENTTARGET") = Nome(evento)
         For i = 0 To campos.Length - 1 Step 2 : d(Nome(campos(i))) = campos(i + 1) : Next
+        If Parcial Then
+            d(Nome("ScriptManager1")) = Nome("ScriptManager1") & "|" & d("__EVENTTARGET")
+            d("__ASYNCPOST") = "true"
+        End If
         Abre(url, d)
     End Sub
 
@@ -204,8 +211,12 @@ Public Class WebTests
         ana.Envia("cabecalho$lnkAlterar")
         Assert.Equal(302, ana.Status)
         ana.Segue()
+        ' Filtrar posts a partial update, as in the browser: the panel sent last is what it shows.
+        ana.Parcial = True
         ana.Envia("lnkFiltrar", "cboEstrutura", "2", "txtSenha", "errada")
-        Assert.Equal("A senha está incorreta", ana.Texto("lblResposta"))
+        Assert.Contains("A senha está incorreta", ana.Html.Substring(ana.Html.LastIndexOf("|updatePanel|")))
+        ana.Parcial = False
+        ana.Abre(ana.Endereco)
         ana.Envia("lnkFiltrar", "cboEstrutura", "2", "txtSenha", "s1")
         Assert.Equal("/Paginas/pgSobreAviso.aspx", ana.Destino)
         ana.Segue()
