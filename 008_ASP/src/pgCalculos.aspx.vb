@@ -85,6 +85,14 @@ Public Class Paginas_pgCalculos
 
     End Sub
 
+    ' Mono restores the observations div's style attribute from view state but not its Style
+    ' collection, so "display:none" set again would be dropped: read the attribute again first.
+    Protected Sub Page_PreLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreLoad
+
+        divObservacoes.Attributes("style") = divObservacoes.Attributes("style")
+
+    End Sub
+
     Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LoadComplete
 
         ' The header knows its employee only after its own Load.

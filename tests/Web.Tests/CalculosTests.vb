@@ -72,6 +72,8 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, entrada1, said
             bruno.Envia("lnkAtualizar", "txtPeriodoIni", c(0), "txtPeriodoFim", c(1))
             Assert.Equal(c(2), bruno.Texto("lblResposta"))
             Assert.Empty(Grade(bruno))
+            ' The observations of the period shown at login are hidden.
+            Assert.Matches("id=""\w*divObservacoes"" style=""display:none;", bruno.Html)
         Next
     End Sub
 
