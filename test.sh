@@ -8,7 +8,7 @@ runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tool
 if [ -z "$DISPLAY" ] && command -v Xvfb >/dev/null; then
   Xvfb :97 -screen 0 1024x768x24 >/dev/null 2>&1 & xvfb=$!
   export DISPLAY=:97
-  trap 'kill $xvfb' EXIT
+  trap 'kill $xvfb 2>/dev/null || true' EXIT
 fi
 status=0; passed=0; failed=0
 for dll in tests/*/bin/Release/*.Tests.dll; do
