@@ -7,6 +7,7 @@ using System.Data;
 using System.Data.Common;
 using System.Globalization;
 using System.IO;
+using System.Text.RegularExpressions;
 using Mono.Data.Sqlite;
 
 namespace Secullum.DBA
@@ -77,7 +78,7 @@ namespace Secullum.DBA
             using (DbCommand cmd = Comando(c, ""))
             {
                 foreach (object v in valores) Adiciona(cmd, Valor(v, TipoDe(v)));
-                cmd.CommandText = sql.Replace("@p", Parametro(0).Substring(0, 2));
+                cmd.CommandText = Sql(sql).Replace("@p", Parametro(0).Substring(0, 2));
                 using (DbDataReader r = cmd.ExecuteReader())
                 {
                     DataTable dt = new DataTable();
@@ -86,6 +87,9 @@ namespace Secullum.DBA
                 }
             }
         }
+
+        /// <summary>The program's SQL as this database reads it.</summary>
+        protected virtual string Sql(string sql) { return sql; }
 
         protected static TiposCampos TipoDe(object v)
         {
@@ -244,6 +248,14 @@ namespace Secullum.DBA
         }
 
         protected override string Parametro(int n) { return "@p" + n; }
+
+        /// <summary>Access joins text with + beside a text literal, SQLite with ||; other literals are left whole.</summary>
+        static readonly Regex Texto = new Regex(@"(\+\s*)?('(?:[^']|'')*')(\s*\+)?");
+
+        protected override string Sql(string sql)
+        {
+            return Texto.Replace(sql, m => (m.Groups[1].Success ? "|| " : "") + m.Groups[2].Value + (m.Groups[3].Success ? " ||" : ""));
+        }
 
         protected override object Valor(object valor, TiposCampos tipo)
         {

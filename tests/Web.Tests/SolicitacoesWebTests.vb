@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Net
 Imports System.Text.RegularExpressions
 Imports Xunit
 
@@ -9,6 +10,8 @@ Public Class SolicitacoesWebTests
     ' Ana heads unit 01 (Bruno, Carla, Davi, Eva); Zeca is in unit 02. Gil answers for 01.02 and only marks as seen.
     ' Eva's 13 requests that change nothing fill Ana's list to a second page (13 a page).
     Private Const Dados As String = "
+update configs set valor = 'SELTEVIO_FMM' where nome = 'config_especial';
+delete from centro_custos;
 insert or replace into estruturas values (9, '02', 'Outra', null);
 insert or replace into estruturas_responsaveis values (1, 3, 8);
 insert or replace into funcionarios (id, nome, n_folha, estrutura_id, web_senha, web_solicitacoes, web_somente_visto) values (8, 'Gil', '80', 1, 's8', 1, 1), (9, 'Zeca', '90', 9, 's9', 0, 0);
@@ -99,6 +102,30 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, obs_tela, data
         Assert.Equal("08:00|12:00", Sql("select entrada1, saida1 from batidas where funcionario_id = 3;"))
         Assert.Equal("12:00|0|1|esqueceu", Sql("select hora, equipamento_id, tipo, motivo from fonte_dados where funcionario_id = 3;"))
         Assert.Equal("1", Sql("select count(*) from web_acoes where id = 103 and data_aceite is not null;"))
+    End Sub
+
+    <Fact>
+    Public Sub Aceitar_BatidaIncluidaEscolheEquipamento()
+        ' With SELTEVIO_PR and cost centres the acceptance asks for the equipment in pgSelEquipamento.
+        Sql("update configs set valor = 'SELTEVIO_FMM SELTEVIO_PR' where nome = 'config_especial';
+insert into centro_custos values (1, 'Geral');
+insert or replace into equipamentos (id, codigo, descricao) values (1, '1', 'Relógio Portaria'), (2, '001', 'Relógio Fábrica');
+insert or replace into web_acoes (id, funcionario_id, data, tipo, entrada1, obs_tela, data_solicitacao, solicitante_id) values
+ (106, 2, '2026-05-07 00:00:00', 0, '09:00', 'pedido-equip', '2026-05-08 10:00:00', 2);")
+        Dim ana = Solicitacoes("10", "s1")
+        ana.Envia("lnkAceitar", Linha(ana, 106, "chkMarcado"), "on")
+        ana.Segue()
+        ana.Envia("lnkOk", "txtMotivo", "relogio")
+        ana.Segue()
+        Assert.EndsWith("pgSelEquipamento.aspx", ana.Destino)
+        ana.Segue()
+        Assert.Equal({"001 - Relógio Fábrica", "1 - Relógio Portaria"}, ana.Opcoes("cboEQUIP").Select(AddressOf WebUtility.HtmlDecode))
+        ana.Envia("lnkOk", "cboEQUIP", "2")
+        Assert.EndsWith("pgSolicitacoesWeb.aspx?acao=equipamento", ana.Destino)
+        ana.Segue()
+        Assert.DoesNotContain("pedido-equip", ana.Html)
+        Assert.Equal("09:00", Sql("select entrada1 from batidas where funcionario_id = 2 and data = '2026-05-07 00:00:00';"))
+        Assert.Equal("2|relogio", Sql("select equipamento_id, motivo from fonte_dados where funcionario_id = 2 and hora = '09:00';"))
     End Sub
 
     <Fact>
