@@ -86,7 +86,8 @@ Partial Class Paginas_DadosUsuario
         Dim Bd As New BancoDeDados(Server.MapPath("..\"))
 
         Dim sb As New Text.StringBuilder
-        Dim codEstrutura As Integer = CInt(Session("FiltroEstruturaId"))
+        ' Val reads an empty or missing filter as 0, as the checks below treat it.
+        Dim codEstrutura As Integer = Val(CStr(Session("FiltroEstruturaId")))
 
         '   Estruturas onde o usuário é gestor de 2 nível
         Using dt As DataTable = Bd.RetornaTabela("select e.cod_estrutura from estruturas e, estruturas_responsaveis er where er.estrutura_id = e.id and er.responsavel_id = " & Session("UsuarioID"))
@@ -207,7 +208,8 @@ Partial Class Paginas_DadosUsuario
         End If
     End Sub
     Protected Sub lnkAlterar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lnkAlterar.Click
-        ' The current RawUrl is passed as pag so that the filter page can return here.
-        Response.Redirect("pgAlterarFiltro.aspx?&pag=" & Request.RawUrl)
+        ' The current RawUrl is passed, encoded, as pag so that the filter page can return here
+        ' with the page's own query string.
+        Response.Redirect("pgAlterarFiltro.aspx?&pag=" & Server.UrlEncode(Request.RawUrl))
     End Sub
 End Class

@@ -25,9 +25,11 @@ Public Class Paginas_pgLogin
     ''' settings.
     ''' </summary>
     Private Function VerificaFormatoDataRegistro() As Boolean
-        Dim key As Microsoft.Win32.RegistryKey
+        Dim key As Microsoft.Win32.RegistryKey = Nothing
         Try
             key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel\International", False)
+            ' Without the key or the value there is no short date pattern set that could differ.
+            If key Is Nothing OrElse key.GetValue("sShortDate") Is Nothing Then Return True
             ' Only the first character of the short date pattern is tested. A pattern starting
             ' with "d" is left alone, and any other is replaced with d/M/yyyy and iDate 1. The key
             ' is reopened writable because the first open is read-only.
@@ -37,11 +39,12 @@ Public Class Paginas_pgLogin
                 key.SetValue("iDate", "1")
                 key.SetValue("sShortDate", "d/M/yyyy")
             End If
-            key.Close()
 
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            If key IsNot Nothing Then key.Close()
         End Try
     End Function
 

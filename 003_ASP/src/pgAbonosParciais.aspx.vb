@@ -20,14 +20,14 @@ Partial Class Paginas_pgAbonosParciais
             Me.Page.ClientScript.RegisterOnSubmitStatement(Me.GetType(), "OnSubmitScript", sScript)
         End If
 
+        'sair caso o usuário não possa alterar marcações (em toda requisição, postbacks também)
+        If CBool(Session("UsuarioAltera")) = False Then
+            Response.Redirect("~/Paginas/pgCalculos.aspx")
+            Exit Sub
+        End If
+
         If Not Page.IsPostBack Then
             divCalendario.Visible = False
-
-            'sair caso o usuário não possa alterar marcações
-            If CBool(Session("UsuarioAltera")) = False Then
-                Response.Redirect("~/Paginas/pgCalculos.aspx", False)
-                Exit Sub
-            End If
         End If
     End Sub
 
@@ -139,7 +139,11 @@ Partial Class Paginas_pgAbonosParciais
         If auto Then
             Dim idJust As Integer = gerais.idJustificativa(txtJustificativa.Text, Me.Page)
             If idJust <= 0 Then
-                resposta = "Justificativa não encontrada."
+                ' Nothing is saved: the message shows as an error and the fields stay filled.
+                lblResposta.Text = "Justificativa não encontrada."
+                lblResposta.ForeColor = Drawing.Color.Red
+                txtJustificativa.Focus()
+                Exit Sub
             Else
                 dba.Inicia_Insert("abonos_parciais")
                 dba.Insere_Campo("funcionario_id", idFunc, Secullum.DBA.TiposCampos.Int)

@@ -101,16 +101,16 @@ Public Class Paginas_pgSolicitacoesWeb
         ' A missing session value converts to False.
         SomenteVisto = Session("SomenteVisto")
 
+        ' Checked on every request, postbacks included; the redirect ends the request, so nothing
+        ' is loaded, shown or accepted without the permission.
+        If Not CBool(Session("SolicitacoesWeb")) Then
+            Response.Redirect("~/Paginas/pgCalculos.aspx")
+        End If
+
         If Not Page.IsPostBack Then
 
             If SomenteVisto Then
                 lnkAceitar.Text = "Salvar"
-            End If
-
-            If Not CBool(Session("SolicitacoesWeb")) Then
-                ' With False the redirect does not end the request, so the rest of this block
-                ' still runs before the browser leaves.
-                Response.Redirect("~/Paginas/pgCalculos.aspx", False)
             End If
 
             ' Columns 11 to 14 are taken by position, so adding or moving grid columns changes
@@ -225,9 +225,9 @@ Public Class Paginas_pgSolicitacoesWeb
 
         DT.Columns.Add("web_data_fechamento_string", GetType(String))
 
-        ' Printing relies on the flags stored by the last grid bind, so the grid must have been
-        ' bound in this session first.
-        If ParaImpressao = True Then
+        ' Printing uses the flags stored by the last grid bind; before a bind with pending rows
+        ' stored any, no punch is marked.
+        If ParaImpressao = True AndAlso Session(MATRIZ_BOOLEAN) IsNot Nothing Then
             matriz_cor = Session(MATRIZ_BOOLEAN)
         End If
 
@@ -554,10 +554,10 @@ Public Class Paginas_pgSolicitacoesWeb
                 ' first six are recorded for printing.
                 For x As Integer = 0 To 9
                     ' The value is laid out as BBGGRR, so the last two hex digits are red:
-                    ' &H1020FF gives red 255, green 32, blue 16. Only six-digit values build a new
-                    ' color; a smaller value keeps the color from the previous punch, or the empty
-                    ' Color on the first one.
-                    strvalor = Hex(cores(x))
+                    ' &H1020FF gives red 255, green 32, blue 16, and &HFF (padded to 0000FF) pure
+                    ' red. A value past six digits keeps the color from the previous punch, or the
+                    ' empty Color on the first one.
+                    strvalor = Hex(cores(x)).PadLeft(6, "0"c)
                     If strvalor.Length = 6 Then
                         cor = Color.FromArgb(("&H" & strvalor.Substring(4, 2)), ("&H" & strvalor.Substring(2, 2)), ("&H" & strvalor.Substring(0, 2)))
                     End If
@@ -578,6 +578,7 @@ Public Class Paginas_pgSolicitacoesWeb
                     End If
                 Next
                 Session(MATRIZ_BOOLEAN) = matriz_cor
+                p4.Finalizar()
 
             Else
                 'selecionar cor do status

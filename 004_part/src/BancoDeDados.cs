@@ -106,33 +106,41 @@ public class BancoDeDados
             xSERVIDOR = "";
             xCONEXAO = "";
             xNOME_BANCOS = "PontoSecullum4";
-            while (!st.EndOfStream)
+            // Closed as soon as it is read, also when a line cannot be read or decoded.
+            try
             {
-                string str = st.ReadLine();
-                if ((str.Trim() != "") && (str.Substring(0,1) != "#")) 
+                while (!st.EndOfStream)
                 {
-                    if (str.ToUpper().StartsWith("TIPO_BANCO"))
+                    string str = st.ReadLine();
+                    if ((str.Trim() != "") && (str.Substring(0,1) != "#")) 
                     {
-                        if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "ACCESS")
-                            tipo_banco = 0;
-                        else if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "SQL SERVER")
-                            tipo_banco = 1;
-                        else if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "ORACLE")
-                            tipo_banco = 2;
+                        if (str.ToUpper().StartsWith("TIPO_BANCO"))
+                        {
+                            if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "ACCESS")
+                                tipo_banco = 0;
+                            else if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "SQL SERVER")
+                                tipo_banco = 1;
+                            else if (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "ORACLE")
+                                tipo_banco = 2;
+                        }
+                        else if (str.ToUpper().StartsWith("SERVIDOR-X"))
+                            xSERVIDOR = Descodifica_BCConfig(str.Substring(str.IndexOf(':') + 1).Trim());
+                        else if (str.ToUpper().StartsWith("SERVIDOR"))
+                            xSERVIDOR = str.Substring(str.IndexOf(':') + 1).Trim();
+                        else if (str.ToUpper().StartsWith("CONEXAO-X"))
+                            xCONEXAO = Descodifica_BCConfig(str.Substring(str.IndexOf(':') + 1).Trim());
+                        else if (str.ToUpper().StartsWith("CONEXAO"))
+                            xCONEXAO = str.Substring(str.IndexOf(':') + 1).Trim();
+                        else if (str.ToUpper().StartsWith("NOME_BANCOS"))
+                            xNOME_BANCOS = str.Substring(str.IndexOf(':') + 1).Trim();
+                        else if ((str.ToUpper().StartsWith("PROVEDOR")) && (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "MICROSOFT"))
+                            MS_Oracle = true;
                     }
-                    else if (str.ToUpper().StartsWith("SERVIDOR-X"))
-                        xSERVIDOR = Descodifica_BCConfig(str.Substring(str.IndexOf(':') + 1).Trim());
-                    else if (str.ToUpper().StartsWith("SERVIDOR"))
-                        xSERVIDOR = str.Substring(str.IndexOf(':') + 1).Trim();
-                    else if (str.ToUpper().StartsWith("CONEXAO-X"))
-                        xCONEXAO = Descodifica_BCConfig(str.Substring(str.IndexOf(':') + 1).Trim());
-                    else if (str.ToUpper().StartsWith("CONEXAO"))
-                        xCONEXAO = str.Substring(str.IndexOf(':') + 1).Trim();
-                    else if (str.ToUpper().StartsWith("NOME_BANCOS"))
-                        xNOME_BANCOS = str.Substring(str.IndexOf(':') + 1).Trim();
-                    else if ((str.ToUpper().StartsWith("PROVEDOR")) && (str.Substring(str.IndexOf(':') + 1).ToUpper().Trim() == "MICROSOFT"))
-                        MS_Oracle = true;
                 }
+            }
+            finally
+            {
+                st.Close();
             }
 
             if (tipo_banco == 0)
@@ -143,8 +151,6 @@ public class BancoDeDados
                 Conexao = new Secullum.DBA.clsMS_ORACLE("Data Source=" + xSERVIDOR + ";Unicode=True;" + xCONEXAO);
             else
                 Conexao = new Secullum.DBA.clsORACLE("Data Source=" + xSERVIDOR + ";" + xCONEXAO); 
-
-            st.Close();
 
         }
         else

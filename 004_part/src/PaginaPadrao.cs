@@ -13,6 +13,6 @@ public class PaginaPadrao : System.Web.UI.Page {
         Gerais gerais = new Gerais(Server.MapPath("..\\"));
         gerais.GravaErro(exc);
 
-        Response.Redirect("pgErro.aspx?msg=" + exc.Message.Replace("\r\n", " "));
+        Response.Redirect("pgErro.aspx?msg=" + Server.UrlEncode(exc.Message.Replace("\r\n", " ")));
     }
 }

@@ -19,7 +19,8 @@ Public Partial Class Paginas_MasterPage
 
     Protected Overrides Sub AddedControl(ByVal control As Control, ByVal index As Integer)
         ' Tratamento para os browsers Safari e Chrome que usam WebKit
-        If (Request.UserAgent.ToUpper.Contains("SAFARI")) Or (Request.UserAgent.ToUpper.Contains("APPLEWEBKIT")) Then
+        ' A request may come without a User-Agent header.
+        If Request.UserAgent IsNot Nothing AndAlso ((Request.UserAgent.ToUpper.Contains("SAFARI")) Or (Request.UserAgent.ToUpper.Contains("APPLEWEBKIT"))) Then
             ' WebKit browsers get full uplevel rendering instead of ASP.NET's reduced output.
             Page.ClientTarget = "uplevel"
         End If

@@ -91,9 +91,10 @@ Public Class Paginas_pgAlterarBatidas
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        If Not Page.IsPostBack Then
+        ' On every request, postbacks included; the redirect ends the request.
+        If Not CBool(Session("UsuarioAltera")) Then Response.Redirect("~/Paginas/pgCalculos.aspx")
 
-            If Not CBool(Session("UsuarioAltera")) Then Response.Redirect("~/Paginas/pgCalculos.aspx", False)
+        If Not Page.IsPostBack Then
 
             divCalendario.Visible = False
 

@@ -63,11 +63,11 @@ Public Class Paginas_pgJustificativas
 
         End If
 
-        If Not Page.IsPostBack Then
+        ' Checked on every request, postbacks included; the redirect ends the request, so no save
+        ' runs without the permission.
+        If Not CBool(Session("UsuarioAltera")) Then Response.Redirect("~/Paginas/pgCalculos.aspx")
 
-            ' Passing False skips Response.End, so the rest of Page_Load still runs after the
-            ' redirect is queued.
-            If Not CBool(Session("UsuarioAltera")) Then Response.Redirect("~/Paginas/pgCalculos.aspx", False)
+        If Not Page.IsPostBack Then
 
             divCalendario.Visible = False
 

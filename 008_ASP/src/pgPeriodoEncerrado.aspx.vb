@@ -111,13 +111,16 @@ Public Class Paginas_pgPeriodoEncerrado
             lblResposta.Visible = True
         End If
     End Sub
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' On every request and before the postback events, so no save runs without the right.
+        If Not CBool(Session.Item("ModWeb_BloqDataFechamento")) And Not "True".Equals(Session.Item("UsuarioEhGerente")) Then
+            Response.Redirect("pgCalculos.aspx")
+        End If
+    End Sub
     Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LoadComplete
         If Not IsPostBack Then
             chkTODOS.Visible = cabecalho.UsaEstrutura
             cabecalho_SelectedIndexChanged()
-            If Not CBool(Session.Item("ModWeb_BloqDataFechamento")) And Not Session.Item("UsuarioEhGerente").Equals("True") Then
-                Response.Redirect("pgCalculos.aspx")
-            End If
         End If
         ScriptManager.RegisterStartupScript(Me.Page, Me.GetType(), "fechar_carregando", "fecha_carregando();", True)
     End Sub

@@ -110,8 +110,8 @@ Public Class Paginas_pgSelEquipamento
             If cboEQUIP.Items.Count > 0 Then
                 cboEQUIP.SelectedIndex = 0
             Else
-                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "alert", "alert('É necessário cadastrar equipamentos para associar com batidas');", True)
-                Response.Redirect("pgSolicitacoesWeb.aspx")
+                ' The page goes back after the warning is shown (a redirect here would end the response first).
+                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "alert", "alert('É necessário cadastrar equipamentos para associar com batidas'); window.location = 'pgSolicitacoesWeb.aspx';", True)
             End If
 
         End If

@@ -32,11 +32,11 @@ Partial Class Paginas_pgSobreAviso
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        If Not Page.IsPostBack Then
+        ' Checked on every request, postbacks included; the redirect ends the request, so no save
+        ' runs without the permission.
+        If Not CType(Session("UsuarioAltera"), Boolean) Then Response.Redirect("~/Paginas/pgCalculos.aspx")
 
-            ' With endResponse False the request is not ended. The rest of Page_Load, including
-            ' HabilitaDados, still runs before the redirect reaches the browser.
-            If Not CType(Session("UsuarioAltera"), Boolean) Then Response.Redirect("~/Paginas/pgCalculos.aspx", False)
+        If Not Page.IsPostBack Then
 
             Call HabilitaDados(False)
 

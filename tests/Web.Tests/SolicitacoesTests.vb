@@ -76,6 +76,36 @@ Public Class SolicitacoesTests
     End Sub
 
     <Fact>
+    Public Sub AbonosParciais_AceiteAutomaticoSemAJustificativaNaoGrava()
+        ' Without new justifications, "ferias" passes the check but names none.
+        Sql("insert or replace into justificativas (id, nome) values (1, 'FERIAS'); update funcionarios set web_data_fechamento = null, web_auto_aceitar = 1 where id = 1;")
+        Dim n = Abre("pgAbonosParciais.aspx", "insert into configs values ('ModWeb_BloqNovasJust', 'True');")
+        Assert.Equal("Justificativa não encontrada.", Resposta(n, "lnkSalvar", "cboFuncionario", "2", "txtData", "09/01/2026", "txtHoraIni", "08:00", "txtHoraFim", "10:00", "txtJustificativa", "ferias", "cboTipo", "Abono Parcial", "txtObservacao", ""))
+        Sql("update funcionarios set web_auto_aceitar = 0 where id = 1;")
+        Assert.Matches("lblResposta""[^>]*color:Red", n.Html)
+        Assert.Contains("value=""ferias"" ", n.Html)
+        Assert.Equal("", Sql("select * from abonos_parciais where data like '2026-01-09%';"))
+    End Sub
+
+    <Fact>
+    Public Sub SemPermissao_SalvarPostadoNaoGrava()
+        ' Bruno may neither change punches nor close periods: a save posted on Ana's form is refused.
+        Sql("update funcionarios set web_data_fechamento = null;")
+        Dim bruno As New Navegador()
+        bruno.Abre(site.Url & "pgLogin.aspx")
+        bruno.Envia("lnkLogin", "txtUsuario", "20", "txtSenha", "s2", "cboModoLogin", "Nº Folha")
+        For Each c In {({"pgJustificativas.aspx", "txtDataIni", "02/02/2026", "txtDataFim", "02/02/2026", "txtJustificativa", "FOLGA", "txtObservacao", "x"}),
+                       ({"pgPeriodoEncerrado.aspx", "txtData", "31/01/2026"})}
+            Dim ana = Abre(c(0))
+            bruno.Html = ana.Html
+            bruno.Endereco = ana.Endereco
+            bruno.Envia("lnkSalvar", c.Skip(1).ToArray())
+            Assert.Equal(302, bruno.Status)
+        Next
+        Assert.Equal("0;0", Sql("select count(*) from web_acoes where data like '2026-02-02%'; select count(web_data_fechamento) from funcionarios;"))
+    End Sub
+
+    <Fact>
     Public Sub SobreAviso_ListaEPedeInclusaoAlteracaoEExclusao()
         Sql("update funcionarios set web_data_fechamento = '2026-02-05 00:00:00' where id = 1; insert into sobre_aviso (id, funcionario_id, data, inicio, fim) values (1, 1, '2026-02-10 00:00:00', '18:00', '22:00'), (2, 1, '2026-02-03 00:00:00', '19:00', '23:00'), (3, 2, '2026-02-11 00:00:00', '18:00', '20:00');")
         Dim n = Abre("pgSobreAviso.aspx")

@@ -74,6 +74,28 @@ insert or replace into web_acoes (id, funcionario_id, data, tipo, obs_tela, data
     End Sub
 
     <Fact>
+    Public Sub SemPermissao_NadaCarregadoNemGravado()
+        Sql("update funcionarios set web_solicitacoes = 0 where id = 8;")
+        Dim gil = Solicitacoes("80", "s8")
+        Assert.Equal(302, gil.Status)
+        Assert.DoesNotContain("pedido-eva", gil.Html)
+        gil.Envia("lnkAceitar", Linha(gil, 105, "chkVisto"), "on")
+        Assert.Equal(302, gil.Status)
+        Assert.Equal("0", Sql("select visto from web_acoes where id = 105;"))
+    End Sub
+
+    <Fact>
+    Public Sub Imprimir_SemPendentesDeBatidas()
+        ' Only Eva's on-call request is pending, so no bind stored the punch colours.
+        Sql("update web_acoes set data_aceite = '2026-05-10 00:00:00' where tipo = 0;")
+        Dim ana = Solicitacoes("10", "s1")
+        ana.Envia("lnkImprimir")
+        Assert.Contains("window.open('pgRelatorio.aspx?tipo=web')", ana.Html)
+        ana.Abre(site.Url & "pgRelatorio.aspx?tipo=web")
+        Assert.Contains("pedido-eva", ana.Html)
+    End Sub
+
+    <Fact>
     Public Sub Aceitar_GravaBatidasEDataAceite()
         Dim ana = Solicitacoes("10", "s1")
         ana.Envia("lnkAceitar", Linha(ana, 101, "chkMarcado"), "on")

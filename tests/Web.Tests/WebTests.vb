@@ -23,6 +23,11 @@ insert into funcionarios (id, nome, n_folha, n_identificador, n_pis, departament
     Private ReadOnly Script As String
 
     Public Sub New()
+        Me.New(Nothing)
+    End Sub
+
+    ''' <summary>With casa, the server runs with that HOME (its account's Mono registry).</summary>
+    Friend Sub New(casa As String)
         Dim raiz As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(raiz, "start-web.sh"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd("/"c))
@@ -34,7 +39,7 @@ insert into funcionarios (id, nome, n_folha, n_identificador, n_pis, departament
         l.Start()
         Dim porta As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
-        Url = Executa("bash", Script & " " & porta & " " & Pasta, "").Trim().Replace("pgLogin.aspx", "")
+        Url = Executa("bash", Script & " " & porta & " " & Pasta, "", casa).Trim().Replace("pgLogin.aspx", "")
     End Sub
 
     Private Shared Sub Copia(de As String, para As String)
@@ -43,8 +48,10 @@ insert into funcionarios (id, nome, n_folha, n_identificador, n_pis, departament
         For Each d In Directory.GetDirectories(de) : Copia(d, Path.Combine(para, Path.GetFileName(d))) : Next
     End Sub
 
-    Private Shared Function Executa(programa As String, args As String, entrada As String) As String
-        Dim p = Process.Start(New ProcessStartInfo(programa, args) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+    Private Shared Function Executa(programa As String, args As String, entrada As String, Optional casa As String = Nothing) As String
+        Dim psi As New ProcessStartInfo(programa, args) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        If casa IsNot Nothing Then psi.EnvironmentVariables("HOME") = casa
+        Dim p = Process.Start(psi)
         p.StandardInput.Write(entrada)
         p.StandardInput.Close()
         Dim saida = p.StandardOutput.ReadToEnd()
@@ -172,6 +179,25 @@ Public Class WebTests
     End Sub
 
     <Fact>
+    Public Sub Login_SemFormatoDeDataNoRegistro()
+        ' The server account's registry holds the key without the short date value.
+        Dim casa = Path.Combine(Path.GetTempPath(), "casa-" & Guid.NewGuid().ToString("N"))
+        Dim chave = Path.Combine(casa, ".mono", "registry", "CurrentUser", "control panel", "international")
+        Directory.CreateDirectory(chave)
+        File.WriteAllText(Path.Combine(chave, "values.xml"), "<values>" & vbLf & "</values>" & vbLf)
+        Try
+            Using outro As New Site(casa)
+                Dim n As New Navegador()
+                n.Abre(outro.Url & "pgLogin.aspx")
+                n.Envia("lnkLogin", "txtUsuario", "10", "txtSenha", "s1", "cboModoLogin", "Nº Folha")
+                Assert.Equal("/Paginas/pgCalculos.aspx", n.Destino)
+            End Using
+        Finally
+            Directory.Delete(casa, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MasterPage_GuardaTituloEMenu()
         Dim n As New Navegador()
         n.Abre(site.Url & "pgSobreAviso.aspx")
@@ -192,6 +218,11 @@ Public Class WebTests
         Assert.DoesNotContain("pgPeriodoEncerrado.aspx", carla.Html)
         Assert.Equal(200, bruno.Status)
         Assert.DoesNotContain("Movimentações", bruno.Html)
+
+        ' A request without a User-Agent header.
+        Using r = CType(WebRequest.Create(site.Url & "pgErro.aspx?msg=x").GetResponse(), HttpWebResponse)
+            Assert.Equal(HttpStatusCode.OK, r.StatusCode)
+        End Using
     End Sub
 
     <Fact>

@@ -44,7 +44,7 @@ Namespace ASP
                     __w.Write(vbCrLf & "                <li>" & vbCrLf & "                    <a href=""pgSolicitacoesWeb.aspx"">Aceitar Solicitações</a>" & vbCrLf & "                </li>" & vbCrLf & "            ")
                 End If
                 __w.Write(vbCrLf & vbCrLf & "            <li>" & vbCrLf & "                <a href=""pgSolicitacoesFuncionario.aspx"">Minhas Solicitações</a>" & vbCrLf & "            </li>" & vbCrLf & vbCrLf & "            ")
-                If TestaMenu(2) Or Session("UsuarioEhGerente").Equals("True") Then
+                If TestaMenu(2) Or "True".Equals(Session("UsuarioEhGerente")) Then
                     __w.Write(vbCrLf & "                <li>" & vbCrLf & "                    <a href=""pgPeriodoEncerrado.aspx"">Período Encerrado</a>" & vbCrLf & "                </li>" & vbCrLf & "            ")
                 End If
                 __w.Write(vbCrLf & "        </ul>" & vbCrLf & "    </li>" & vbCrLf & "    ")

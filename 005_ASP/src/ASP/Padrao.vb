@@ -166,7 +166,7 @@ Public Class Padrao
         Get
             ' This folder must match the one in the style sheet path, or theme-relative URLs will
             ' resolve elsewhere.
-            Return "/App_Themes/Padrao/"
+            Return "~/App_Themes/Padrao/"
         End Get
     End Property
     
