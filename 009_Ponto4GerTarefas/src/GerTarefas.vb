@@ -173,7 +173,9 @@ Public Class GerTarefas
         Call PararServico()
 
         Try
-            If Not thrAGUARDA_BANCO Is Nothing Then
+            ' A failed restart stops the service from the reconnect thread itself, which cannot
+            ' wait for its own end.
+            If Not thrAGUARDA_BANCO Is Nothing AndAlso thrAGUARDA_BANCO IsNot System.Threading.Thread.CurrentThread Then
                 thrAGUARDA_BANCO.Join()
 
                 System.GC.Collect()
@@ -545,9 +547,12 @@ Public Class GerTarefas
                                     managed_thread_finished.WaitOne()
                                 Next
 
-                                msg = objP4_PRINCIPAL.DLLExecutaBackup(NomeArquivo, Date.MinValue, Date.MinValue)
-
-                                fazendoBackup.Set()
+                                ' Set in every case, also when the backup throws.
+                                Try
+                                    msg = objP4_PRINCIPAL.DLLExecutaBackup(NomeArquivo, Date.MinValue, Date.MinValue)
+                                Finally
+                                    fazendoBackup.Set()
+                                End Try
 
                                 ' The upload happens only when the local backup returned no
                                 ' message, HabilitaBacRemoto is "True" and the task row has
