@@ -8,6 +8,11 @@ Class Dados
 
         Me.oCONN = Me.RetornaConexao(Online.CaminhoAplicacao)
 
+        ' Oracle without the Microsoft provider has no connection here.
+        If Me.oCONN Is Nothing Then
+            Throw New InvalidOperationException("Sem o cliente da Oracle não há como conectar: bc_config.ini deve ter PROVEDOR: MICROSOFT")
+        End If
+
     End Sub
 
     ''' <summary>
@@ -93,8 +98,7 @@ Class Dados
                         ElseIf sLINHA.ToUpper.StartsWith("PROVEDOR") Then    'NOVO (ORACLE)
 
                             ' Oracle is used only when a PROVEDOR line says MICROSOFT.
-                            ' Otherwise this method returns Nothing, and callers must check
-                            ' for it.
+                            ' Otherwise this method returns Nothing, and New refuses it.
                             bb = sLINHA.Substring(sLINHA.IndexOf(":"c) + 1).ToUpper.Trim = "MICROSOFT"
 
                             If bb Then

@@ -12,6 +12,9 @@ Public Class Online
     Public Shared CaminhoAplicacao As String
     Dim WithEvents oPonto4 As Ponto4DLL.clsP4_PRINCIPAL
     Dim oREGS As Ponto4DLL.clsREGS_OFFLINE
+    ' Guards oREGS, which the import replaces: a lock on oREGS itself could be taken on the
+    ' discarded object, or on Nothing while it is replaced.
+    Dim lockREGS As New Object
     Dim oNEGADOS As New AcessosNegados
     Dim WithEvents oKernel As Kernel7x.Alternativo
     Dim WithEvents oInner As Inner
@@ -568,7 +571,14 @@ Public Class Online
     Private Sub tmrDigitais_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmrDigitais.Elapsed
         Try
             tmrDigitais.Stop()
-            thrCARREGA_DIGITAIS = New System.Threading.Thread(AddressOf CarregaDigitais)
+            ' The loading's errors are logged on its thread: unhandled there they would end the service.
+            thrCARREGA_DIGITAIS = New System.Threading.Thread(Sub()
+                                                                  Try
+                                                                      CarregaDigitais()
+                                                                  Catch ex As Exception
+                                                                      GravaLog(ex)
+                                                                  End Try
+                                                              End Sub)
             thrCARREGA_DIGITAIS.Start()
             thrCARREGA_DIGITAIS.Join()
             thrCARREGA_DIGITAIS = Nothing
@@ -697,7 +707,7 @@ Public Class Online
                                Optional ByVal porPis As Boolean = False)
 
         Try
-            SyncLock oREGS
+            SyncLock lockREGS
                 tmrImportar.Stop()
                 tmrImportar.Start()
                 oREGS.IncluirRegistro(data, hora, cracha, equipamento_id, saida, funcao, nsr, If(porPis, 2, 0), -1)
@@ -710,7 +720,7 @@ Public Class Online
     Private Sub ImportarRegistros()
         Try
             If oREGS Is Nothing Then Return
-            SyncLock oREGS
+            SyncLock lockREGS
                 oREGS.ImportaBatidas(True)
                 SalvarRejeitados()
                 oREGS = Nothing
@@ -824,11 +834,16 @@ Public Class Online
 
     Private Sub SalvarRecebidos(ByVal linhaArquivo As String)
         Dim reg_thrd As New System.Threading.Thread(Sub()
-                                                        SyncLock lockArquivoRecebidos
-                                                            Using arquivo As New StreamWriter(CaminhoAplicacao & "Recebidos\" & nomeArquivoRecebidos, True, System.Text.Encoding.GetEncoding(1252))
-                                                                arquivo.WriteLine(linhaArquivo)
-                                                            End Using
-                                                        End SyncLock
+                                                        ' A failed write is logged; thrown on this thread it would end the service.
+                                                        Try
+                                                            SyncLock lockArquivoRecebidos
+                                                                Using arquivo As New StreamWriter(CaminhoAplicacao & "Recebidos\" & nomeArquivoRecebidos, True, System.Text.Encoding.GetEncoding(1252))
+                                                                    arquivo.WriteLine(linhaArquivo)
+                                                                End Using
+                                                            End SyncLock
+                                                        Catch ex As Exception
+                                                            GravaLog(ex)
+                                                        End Try
                                                     End Sub)
         reg_thrd.Start()
     End Sub
@@ -1080,9 +1095,19 @@ Public Class Online
     End Sub
 
     Private _cancelouComu As Boolean
+    Private _comunicando As Boolean
     Private Delegate Function dlgComunicacaoGenerica(ByRef dados As DataTable) As RespostaComunicacao
 
     Private Sub ComunicacaoGenerica(ByVal index As Integer, ByVal Comu As dlgComunicacaoGenerica)
+        ' One communication at a time: the context, the cancel flag and the last error are shared,
+        ' so a client that asks while one runs is answered at once.
+        SyncLock Me
+            If _comunicando Then
+                OperationContext.Current.GetCallbackChannel(Of IComunicacaoCallback)().FimComunicacao(New RespostaComunicacao With {.Erro = True, .Mensagem = "Já existe uma comunicação em andamento"})
+                Return
+            End If
+            _comunicando = True
+        End SyncLock
         _contexto = OperationContext.Current
 
         thrCOMUNICACAO = New Threading.Thread(Sub()
@@ -1111,6 +1136,7 @@ Public Class Online
                                                       DadosRetorno.Erro = True
                                                       DadosRetorno.Mensagem = "Houve um erro na comunicação: " & ex.Message
                                                   Finally
+                                                      _comunicando = False
                                                       Try
                                                           If Not Callback Is Nothing Then
                                                               If Not Tabela Is Nothing Then
@@ -1546,7 +1572,7 @@ Public Class Online
                                                           If temp_codigo = "" Then
                                                               Exit While
                                                           End If
-                                                          Dados.Rows.Add(matricula, temp_codigo, dedo, master)
+                                                          Dados.Rows.Add(temp_codigo, matricula, dedo, master)
                                                       End While
 
                                                       Exit For
@@ -1569,7 +1595,7 @@ FIM:
                                               InformaProgresso("Apagando todas digitais", 0, 0)
 
                                               While True
-                                                  If _cancelouComu Then Return resposta
+                                                  If _cancelouComu Then oKernel.EndLargeTransfer(equipamentos(indice_equip).ThreadIndex) : Return resposta
                                                   _ultimoErroKernel = 0
                                                   resposta.Erro = Not oKernel.Bio_DelTemplateTodas(equipamentos(indice_equip).ThreadIndex)
                                                   If Not ContinuarTentando(indice_equip) Then Exit While

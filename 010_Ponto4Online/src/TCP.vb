@@ -20,6 +20,9 @@ Class TCP
         server = New TcpListener(IPAddress.Parse(RetornaIPLocal()), Porta)
         server.Start()
 
+        ' Cleared before the thread starts, so a PararEscutarPorta that comes before the thread
+        ' runs still stops it.
+        parar = False
         ' Accepting runs on its own thread, so ChegouDados is raised there and Windows Forms
         ' handlers must marshal to the UI thread.
         t = New Threading.Thread(AddressOf TestaDados)
@@ -51,7 +54,6 @@ Class TCP
             Dim sb As StringBuilder
             Try
                 sb = New StringBuilder
-                parar = False
                 Do Until parar
                     If server.Pending Then
                         s = server.AcceptSocket()

@@ -1,6 +1,6 @@
 // Stands in for a Prisma/Primme time clock reached over TCP: it answers the frames that the online service's
-// HenryPrismaPrimmeProtocolo builds (STX, length low/high, "66+<command>+00[+data]", XOR checksum, ETX) with the
-// frame that its reply readers take: "66+<error>+<command>[+data]", error "00" when all went well. Its stored
+// HenryPrismaPrimmeProtocolo builds (STX, length low/high, "66+<command>+00[+data]", XOR checksum, ETX) with a
+// frame of the same layout: "66+<command>+<error>[+data]", error "00" when all went well. Its stored
 // punches are the AFD lines of a text file (one line each, NSR in the first 9 characters), read again on every
 // request so that lines can be added.
 //   RQ with "RNC": count of records not yet collected; "R": count of records; other status: 0.
@@ -113,7 +113,7 @@ namespace PrismaPrimme
         string Responder(string mensagem)
         {
             var campos = mensagem.Split(new[] { '+' }, 4);
-            if (campos.Length < 3 || campos[0] != "66") return "66+01+" + (campos.Length > 1 ? campos[1] : "");
+            if (campos.Length < 3 || campos[0] != "66") return "66+" + (campos.Length > 1 ? campos[1] : "") + "+01";
             var comando = campos[1];
             var dados = campos.Length > 3 ? campos[3] : "";
             lock (this)
@@ -125,7 +125,7 @@ namespace PrismaPrimme
                 {
                     var quantidade = dados == "RNC" ? registros.Count(l => Nsr(l) > ultimoColetado)
                                    : dados == "R" ? registros.Count : 0;
-                    return "66+00+RQ+" + quantidade;
+                    return "66+RQ+00+" + quantidade;
                 }
                 if (comando == "RR")
                 {
@@ -133,12 +133,12 @@ namespace PrismaPrimme
                     int quantidade;
                     long nsr;
                     if (partes.Length != 3 || partes[0] != "N" || !int.TryParse(partes[1], out quantidade) || !long.TryParse(partes[2], out nsr))
-                        return "66+02+RR";
+                        return "66+RR+02";
                     var enviados = registros.Where(l => Nsr(l) >= nsr).Take(quantidade).ToList();
                     if (enviados.Count > 0) ultimoColetado = Math.Max(ultimoColetado, Nsr(enviados.Last()));
-                    return "66+00+RR+" + string.Join("\r\n", enviados);
+                    return "66+RR+00+" + string.Join("\r\n", enviados);
                 }
-                return "66+01+" + comando;
+                return "66+" + comando + "+01";
             }
         }
 

@@ -132,6 +132,11 @@ Public Class DispositivosTests
         Dim recebidos = s.Pasta & "Recebidos/" & Now.ToString("yyyy-MM-dd") & ".txt"
         Espera(Function() File.Exists(recebidos) AndAlso File.ReadAllText(recebidos).Contains("0000000013131220260800012345678901"), "AFD recebido")
         Espera(Function() Batida(New Date(2026, 12, 13), "08:00"), "batida por PIS")
+        ' A line that cannot be written to Recebidos is still stored; the failure is only logged.
+        Directory.Delete(s.Pasta & "Recebidos", True)
+        File.AppendAllText(s.Pasta & "afd.txt", "0000000023131220260900012345678901" & vbCrLf)
+        Espera(Function() Batida(New Date(2026, 12, 13), "09:00"), "batida sem a pasta Recebidos")
+        Directory.CreateDirectory(s.Pasta & "Recebidos")
     End Sub
 
     <Fact>

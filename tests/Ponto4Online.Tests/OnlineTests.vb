@@ -147,6 +147,33 @@ Public Class OnlineTests
     End Sub
 
     <Fact>
+    Public Sub ComunicacaoDeOutroClienteRecusadaEnquantoUmaCorre()
+        ' While the clock does not answer, the first communication keeps trying it.
+        s.Relogio1("down")
+        Try
+            Dim primeira = Threading.Tasks.Task.Run(Function() Chama(Sub(c) c.IniciarEnviarDataHora("1")))
+            Threading.Thread.Sleep(1000)
+            Dim segunda = Chama(Sub(c) c.IniciarEnviarDataHora("1"))
+            Assert.Equal("Já existe uma comunicação em andamento", segunda.Resultado.Mensagem)
+            Assert.True(primeira.Result.Resultado.Erro)
+            Assert.NotEqual("Já existe uma comunicação em andamento", primeira.Result.Resultado.Mensagem)
+        Finally
+            File.Delete(s.Pasta & "Kernel7x/h7x001.down")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OracleSemProvedorMicrosoftRecusadoAoConectar()
+        File.WriteAllText(s.Pasta & "bc_config.ini", "TIPO_BANCO: ORACLE" & vbCrLf)
+        Try
+            Dim erro = Assert.Throws(Of Reflection.TargetInvocationException)(Function() Activator.CreateInstance(GetType(Online).Assembly.GetType("Ponto4Online.Dados"), True))
+            Assert.Contains("Oracle", erro.InnerException.Message)
+        Finally
+            File.Delete(s.Pasta & "bc_config.ini")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OperacoesWcfNoRelogio()
         Dim ok = Sub(r As Retorno)
                      Assert.False(r.Resultado.Erro, r.Resultado.Mensagem)

@@ -101,16 +101,21 @@ Namespace HenryPrismaPrimme
             Dim inicio, fim As Integer
             Dim i As Integer
             Dim retorno As String
+            Dim separadores As Integer
 
             'Verifica se o buffer é grande o suficiente para ser processado
             If bufferRecebido.Length < 9 Then Return False
 
             'Tira os 3 primeiro bytes, 0x02, 0x9E e 0X42)
+            'O código de retorno vem depois do índice e do comando, após o segundo separador
             For i = 3 To bufferRecebido.Length - 1
                 If bufferRecebido(i) = PC_SEPARADOR_BYTE Then
-                    'Incrementa para pular o separador
-                    inicio = i + 1
-                    Exit For
+                    separadores += 1
+                    If separadores = 2 Then
+                        'Incrementa para pular o separador
+                        inicio = i + 1
+                        Exit For
+                    End If
                 End If
             Next
 
