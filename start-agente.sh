@@ -1,7 +1,7 @@
 #!/bin/bash
 # Starts the tray agent (011_Ponto4OnlineAgente) from the install folder under Xvfb.
-#   ./start-agente.sh      starts minimized to the tray
-#   ./start-agente.sh 1    starts with the window shown
+#   ./start-agente.sh      starts with the window shown
+#   ./start-agente.sh 1    starts minimized to the tray
 # Other arguments pass through. DISPLAY defaults to :99, where an Xvfb is started if none runs.
 # The runtime is linked as "Ponto4Online_Agente" in the install folder: Mono names a process after
 # its runtime binary, and the agent's single-instance check looks for that process name.

@@ -164,10 +164,10 @@ Public Class frmAGENTE
             End If
         Next
 
-        ' An argument starting with "1" keeps the window open with an immediate status refresh.
-        ' Without one, the form goes to the tray through the Resize handler, which also stops
+        ' Without an argument starting with "1" the window stays open with an immediate status
+        ' refresh. With one, the form goes to the tray through the Resize handler, which also stops
         ' polling.
-        If iniciarMinimizado Then
+        If Not iniciarMinimizado Then
             mTimer_Tick(Nothing, Nothing)
             mTimer.Start()
         Else
@@ -183,16 +183,18 @@ Public Class frmAGENTE
         btnCONFIG.Enabled = False
 
         Try
-            Dim servico As New ManagementObject("Win32_Service.Name='" & mServiceController.ServiceName & "'")
-            ' Win32_Service reports "Auto" here, while ChangeStartMode below expects "Automatic".
-            ' Any other mode leaves the combo's previous selection in place.
-            Select Case servico.Properties("StartMode").Value.ToString
-                Case "Auto"
-                    cmbINICIAR.SelectedIndex = 0
-                Case "Manual"
-                    cmbINICIAR.SelectedIndex = 1
-            End Select
-            servico.Dispose()
+            ' Nothing is chosen unless the mode loads as one of the two the combo offers.
+            cmbINICIAR.SelectedIndex = -1
+            Using servico As New ManagementObject("Win32_Service.Name='" & mServiceController.ServiceName & "'")
+                ' Win32_Service reports "Auto" here, while ChangeStartMode below expects "Automatic".
+                ' Any other mode, such as Disabled, leaves the combo with nothing chosen.
+                Select Case servico.Properties("StartMode").Value.ToString
+                    Case "Auto"
+                        cmbINICIAR.SelectedIndex = 0
+                    Case "Manual"
+                        cmbINICIAR.SelectedIndex = 1
+                End Select
+            End Using
         Catch ex As Exception
             MsgBox(Traducao.TraduzPalavra("Houve um erro ao carregar informações do serviço", False, False), MsgBoxStyle.Critical)
         End Try
@@ -208,19 +210,22 @@ Public Class frmAGENTE
         btnCONFIG_FECHAR.Enabled = False
 
         Try
-            Dim servico As New ManagementObject("Win32_Service.Name='" & mServiceController.ServiceName & "'")
-            Dim inParams(0) As Object
-            ' Index 0 means automatic and anything else, including -1 when nothing is selected,
-            ' writes Manual.
-            Select Case cmbINICIAR.SelectedIndex
-                Case 0
-                    inParams(0) = "Automatic"
-                Case Else
-                    inParams(0) = "Manual"
-            End Select
-            servico.InvokeMethod("ChangeStartMode", inParams)
-            servico.Put()
-            servico.Dispose()
+            Using servico As New ManagementObject("Win32_Service.Name='" & mServiceController.ServiceName & "'")
+                Dim inParams(0) As Object
+                ' Index 0 means automatic and 1 manual; with nothing selected (-1) the start mode
+                ' is left as it is.
+                Select Case cmbINICIAR.SelectedIndex
+                    Case 0
+                        inParams(0) = "Automatic"
+                    Case 1
+                        inParams(0) = "Manual"
+                End Select
+                ' ChangeStartMode answers 0 when the mode was changed.
+                If inParams(0) IsNot Nothing AndAlso CInt(servico.InvokeMethod("ChangeStartMode", inParams)) <> 0 Then
+                    MsgBox(Traducao.TraduzPalavra("Houve um erro ao configurar o serviço", False, False), MsgBoxStyle.Critical)
+                End If
+                servico.Put()
+            End Using
         Catch ex As Exception
             MsgBox(Traducao.TraduzPalavra("Houve um erro ao configurar o serviço", False, False), MsgBoxStyle.Critical)
         End Try

@@ -85,55 +85,55 @@ Public Class AgenteTests
     End Sub
 
     <Fact>
-    Public Sub SemArgumento_IniciaNaBandeja()
-        Com("", Sub(p)
-                    Threading.Thread.Sleep(2000)
-                    Assert.Empty(tela.Janelas(JANELA))
-                    Assert.False(p.HasExited)
-                End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub Argumento1_MostraJanela_StatusFicaVerificando()
+    Public Sub Argumento1_IniciaNaBandeja()
         Com("1", Sub(p)
-                     Assert.True(tela.Espera(JANELA))
                      Threading.Thread.Sleep(2000)
-                     Assert.Single(tela.Janelas("Verificando..."))
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SegundaCopia_Recusa()
-        Com("1", Sub(p)
-                     Assert.True(tela.Espera(JANELA))
-                     Dim segunda = tela.Iniciar("1")
-                     Assert.True(tela.Espera("OK"))
-                     Assert.Single(tela.Janelas(JANELA))
-                     Mensagem()
-                     Assert.True(segunda.WaitForExit(5000))
+                     Assert.Empty(tela.Janelas(JANELA))
                      Assert.False(p.HasExited)
                  End Sub)
     End Sub
 
     <Fact>
+    Public Sub SemArgumento_MostraJanela_StatusFicaVerificando()
+        Com("", Sub(p)
+                    Assert.True(tela.Espera(JANELA))
+                    Threading.Thread.Sleep(2000)
+                    Assert.Single(tela.Janelas("Verificando..."))
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SegundaCopia_Recusa()
+        Com("", Sub(p)
+                    Assert.True(tela.Espera(JANELA))
+                    Dim segunda = tela.Iniciar("")
+                    Assert.True(tela.Espera("OK"))
+                    Assert.Single(tela.Janelas(JANELA))
+                    Mensagem()
+                    Assert.True(segunda.WaitForExit(5000))
+                    Assert.False(p.HasExited)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub IniciarParar_MostramErroDoServico()
-        Com("1", Sub(p)
-                     tela.Clica("Iniciar")
-                     Mensagem()
-                     tela.Clica("Parar")
-                     Mensagem()
-                     Assert.Single(tela.Janelas("Verificando..."))
-                 End Sub)
+        Com("", Sub(p)
+                    tela.Clica("Iniciar")
+                    Mensagem()
+                    tela.Clica("Parar")
+                    Mensagem()
+                    Assert.Single(tela.Janelas("Verificando..."))
+                End Sub)
     End Sub
 
     <Fact>
     Public Sub Configurar_MostraErroEPainel()
-        Com("1", Sub(p)
-                     tela.Clica("Configurar")
-                     Mensagem()
-                     tela.Clica("Fechar")
-                     Mensagem()
-                     Assert.Empty(tela.Janelas("Fechar"))
-                 End Sub)
+        Com("", Sub(p)
+                    tela.Clica("Configurar")
+                    Mensagem()
+                    tela.Clica("Fechar")
+                    Mensagem()
+                    Assert.Empty(tela.Janelas("Fechar"))
+                End Sub)
     End Sub
 End Class
