@@ -34,7 +34,7 @@ Partial Class Paginas_pgAbonosParciais
     Private Function ConsisteDataFechamento() As Boolean
         Dim bd As BancoDeDados = New BancoDeDados(Server.MapPath("..\"))
         Dim dba As Secullum.DBA.IDBConnection = bd.RetornaConexao()
-        Dim dtWeb As DataTable = dba.RetornaTabela("select web_data_fechamento from funcionarios where id = " & CType(cabecalho, Paginas_DadosUsuario).IDFuncionario, 0)
+        Dim dtWeb As DataTable = dba.RetornaTabela("select web_data_fechamento from funcionarios where id = " & cabecalho.IDFuncionario, 0)
         Dim dataWeb As Date = Nothing
 
         If dtWeb.Rows(0).Item(0) IsNot DBNull.Value Then
@@ -120,7 +120,7 @@ Partial Class Paginas_pgAbonosParciais
         End If
 
         Dim idFunc As Integer = CInt(Session("UsuarioID"))
-        If CType(cabecalho, Paginas_DadosUsuario).IDFuncionario > 0 Then idFunc = CType(cabecalho, Paginas_DadosUsuario).IDFuncionario
+        If cabecalho.IDFuncionario > 0 Then idFunc = cabecalho.IDFuncionario
 
         Dim bd As New BancoDeDados(Server.MapPath("..\"))
         Dim dba As Secullum.DBA.IDBConnection = bd.RetornaConexao()

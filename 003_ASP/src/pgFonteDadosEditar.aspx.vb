@@ -54,12 +54,10 @@ Public Class Paginas_pgFonteDadosEditar
                 Case "i"
                     lblAviso.Text = "Informe o motivo da inclusão manual"
                     lblTipo.Text = "Inclusão manual"
-                    Exit Select
 
                 Case Else
                     lblAviso.Text = "Informe o motivo do descarte do seguinte registro original"
                     lblTipo.Text = "Desconsiderado"
-                    Exit Select
             End Select
 
             lblRegistro.Text = CStr(Session("FDEditarDados"))
