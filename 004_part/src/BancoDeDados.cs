@@ -36,10 +36,7 @@ public class BancoDeDados
     //*********************************************************************************
     public System.Data.DataTable RetornaTabela(string ComandoSQL)
     {
-        System.Data.DataTable Dr;
-        Dr = RetornaConexao().RetornaTabela(ComandoSQL, 0);
-
-        return Dr;
+        return RetornaConexao().RetornaTabela(ComandoSQL, 0);
     }
     //*********************************************************************************
     public System.Data.DataTable RetornaTabela(string ComandoSQL, params object[] Valores)
@@ -49,42 +46,22 @@ public class BancoDeDados
     //*********************************************************************************
     public string DataSQL(DateTime Data)
     {
-
-        string retorno;
-        retorno = RetornaConexao().DataSQL(Data);
-
-        return retorno;
-
+        return RetornaConexao().DataSQL(Data);
     }
     //*********************************************************************************
     public string BooleanSQL(bool Valor)
     {
-
-        string retorno;
-        retorno = RetornaConexao().BooleanSQL(Valor);
-
-        return retorno;
-
+        return RetornaConexao().BooleanSQL(Valor);
     }
     //*********************************************************************************
     public string ValorSQL(string Valor)
     {
-
-        string retorno;
-        retorno = RetornaConexao().ValorSQL(Valor);
-
-        return retorno;
-
+        return RetornaConexao().ValorSQL(Valor);
     }
     //*********************************************************************************
     public bool AntiSQLIn(string Texto)
     {
-
-        bool retorno;
-        retorno = RetornaConexao().AntiSQLIn(Texto);
-
-        return retorno;
-
+        return RetornaConexao().AntiSQLIn(Texto);
     }
     //*********************************************************************************
     public Secullum.DBA.IDBConnection RetornaConexao()

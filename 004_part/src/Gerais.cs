@@ -161,7 +161,7 @@ public class Gerais
     {
         const double chour = 60;
         bool negativo = minutos < 0;
-        double resto = Math.Abs(minutos % 60);
+        double resto = Math.Abs(minutos % chour);
         minutos = Math.Abs(minutos) - resto;
 
         string retorno = Strings.Format(Math.Round(minutos / chour), "00") + ":" + Strings.Format(resto, "00");
