@@ -8,8 +8,8 @@ namespace Ponto4DLL
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("C14C22A3-80C6-4C0D-A0CF-6BAA08A0283B")]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("Ponto4DLL.__clsIMP_FUNCIONARIOS\0\0")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class clsIMP_FUNCIONARIOSClass : _clsIMP_FUNCIONARIOS, clsIMP_FUNCIONARIOS, __clsIMP_FUNCIONARIOS_Event
     {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -31,8 +31,8 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.GuidAttribute("ED5DB656-38BB-49A6-86A7-7193E1226C1B")]
     public class clsINTEGRACAOClass : _clsINTEGRACAO, clsINTEGRACAO
     {
@@ -55,8 +55,8 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.GuidAttribute("6B16F2EB-6D73-4A2D-9A3A-047ADCDB3D99")]
     public class clsINTEGRACAO_EXTERNAClass : _clsINTEGRACAO_EXTERNA, clsINTEGRACAO_EXTERNA
     {
@@ -66,8 +66,8 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.GuidAttribute("62F24E85-81D1-4CF6-96CF-A9EC13AC3BE7")]
     public class clsIP_RESOLVEClass : _clsIP_RESOLVE, clsIP_RESOLVE
     {
@@ -83,8 +83,8 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.GuidAttribute("A14AB90F-ACF6-48FF-BF01-5B37653FB2E4")]
     public class clsP4_PRINCIPALClass : _clsP4_PRINCIPAL, clsP4_PRINCIPAL
     {
@@ -120,10 +120,10 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("6AEE4E8D-E9C8-4458-97D7-5B6CC0A766D6")]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("Ponto4DLL.__clsREGS_OFFLINE\0\0")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class clsREGS_OFFLINEClass : _clsREGS_OFFLINE, clsREGS_OFFLINE, __clsREGS_OFFLINE_Event
     {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -197,9 +197,9 @@ namespace Ponto4DLL
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("5C0F73BE-2D09-40B7-B765-AC49B3EE11F0")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("Ponto4DLL.__clsSOLICITACOES_WEB\0\0")]
     public class clsSOLICITACOES_WEBClass : _clsSOLICITACOES_WEB, clsSOLICITACOES_WEB, __clsSOLICITACOES_WEB_Event
     {

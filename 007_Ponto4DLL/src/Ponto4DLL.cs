@@ -4,7 +4,7 @@ namespace Ponto4DLL
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [TypeLibType(((short) 4304))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("5955BD0B-6CB9-4862-86AF-08A7C5CAB030")]
     [ComImport]
     public interface _clsEQUIPAMENTO
@@ -179,7 +179,7 @@ namespace Ponto4DLL
     }
 
     [Guid("821C7878-5A46-4E72-B729-81497C65932C")]
-    [TypeLibType(((short) 4304))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [ComImport]
     public interface _clsFONTE_DADOS
     {
@@ -201,7 +201,7 @@ namespace Ponto4DLL
         void ApagarID([In, Out] ref int Id);
     }
 
-    [TypeLibType(((short) 4304))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("0FF39D43-A687-4F9C-94FE-C7CCB16C4988")]
     [ComImport]
     public interface _clsIMP_FUNCIONARIOS
