@@ -330,7 +330,7 @@ Public Class Paginas_pgAlterarBatidas
                 conn.Inicia_Insert("web_acoes")
                 conn.Insere_Campo("funcionario_id", usuarioID, Secullum.DBA.TiposCampos.Inteiro)
                 conn.Insere_Campo("data", data, Secullum.DBA.TiposCampos.Data)
-                conn.Insere_Campo("tipo", 0, Secullum.DBA.TiposCampos.Inteiro)
+                conn.Insere_Campo("tipo", CInt(TipoAcao.AlterarPonto), Secullum.DBA.TiposCampos.Inteiro)
 
             Else
 

@@ -270,7 +270,7 @@ Public Class Paginas_pgJustificativas
             ' Looks for a request for this employee and day that has no data_aceite yet and has
             ' tipo 0. If one exists it is updated, not duplicated, so there is at most one pending
             ' request of this type per day.
-            dt = objBanco.RetornaTabela("select id from web_acoes where data_aceite is null and funcionario_id = " & usuarioID & " and tipo = " & CInt(0).ToString & " and data = " & objBanco.DataSQL(CDate(txtDataIni.Text).AddDays(i)))
+            dt = objBanco.RetornaTabela("select id from web_acoes where data_aceite is null and funcionario_id = " & usuarioID & " and tipo = " & CInt(TipoAcao.AlterarPonto).ToString & " and data = " & objBanco.DataSQL(CDate(txtDataIni.Text).AddDays(i)))
 
             Try
 
@@ -279,7 +279,7 @@ Public Class Paginas_pgJustificativas
                     conn.Inicia_Insert("web_acoes")
                     conn.Insere_Campo("funcionario_id", usuarioID, Secullum.DBA.TiposCampos.Inteiro)
                     conn.Insere_Campo("data", CDate(txtDataIni.Text).AddDays(i), Secullum.DBA.TiposCampos.Data)
-                    conn.Insere_Campo("tipo", 0, Secullum.DBA.TiposCampos.Inteiro)
+                    conn.Insere_Campo("tipo", CInt(TipoAcao.AlterarPonto), Secullum.DBA.TiposCampos.Inteiro)
 
                 Else
 

@@ -26,7 +26,7 @@ Partial Class Paginas_pgSobreAviso
     Protected Shadows ReadOnly Property ApplicationInstance() As System.Web.HttpApplication
         Get
             ' Return the HttpApplication context from the current HTTP request
-            Return CType(Context.ApplicationInstance, System.Web.HttpApplication)
+            Return Context.ApplicationInstance
         End Get
     End Property
 
@@ -82,7 +82,7 @@ Partial Class Paginas_pgSobreAviso
             With BD
                 ' Both period ends are inclusive, and rows come sorted by day and then by start
                 ' time.
-                Dados = .RetornaTabela("select id, data, inicio, fim from sobre_aviso where funcionario_id = " + CType(cabecalho, Paginas_DadosUsuario).IDFuncionario.ToString +
+                Dados = .RetornaTabela("select id, data, inicio, fim from sobre_aviso where funcionario_id = " + cabecalho.IDFuncionario.ToString +
                                        " and data >= " + BD.DataSQL(CDate(txtDataIni.Text)) + " and data <= " + BD.DataSQL(CDate(txtDataFim.Text)) + "order by data, inicio")
                 ' An empty result shows the notice and unbinds the grid instead of showing an
                 ' empty table.
@@ -243,7 +243,7 @@ Partial Class Paginas_pgSobreAviso
 
         'TEM QUE CONSISTIR UMA DATA MAIOR OU IGUAL AO PERIODO DE FECHAMENTO
         Dim conx As Secullum.DBA.IDBConnection = BD.RetornaConexao
-        dadosF = conx.RetornaTabela("select web_data_fechamento from funcionarios where id = " + CType(cabecalho, Paginas_DadosUsuario).IDFuncionario.ToString, 0)
+        dadosF = conx.RetornaTabela("select web_data_fechamento from funcionarios where id = " + cabecalho.IDFuncionario.ToString, 0)
 
         DataFech = Date.MinValue
         If dadosF.Rows(0).Item(0) IsNot DBNull.Value Then
@@ -308,17 +308,17 @@ Partial Class Paginas_pgSobreAviso
         'verifica se as informações estão corretas
         If Not ConsisteDados() Then Exit Sub
 
-        Dim IDFunc As Integer = CType(cabecalho, Paginas_DadosUsuario).IDFuncionario
+        Dim IDFunc As Integer = cabecalho.IDFuncionario
 
         'altera ou inclui?
-        Dim id_excluir As Integer = hidID.Value
+        Dim id_alterar As Integer = hidID.Value
         Dim conx As Secullum.DBA.IDBConnection = New BancoDeDados(Server.MapPath("..\")).RetornaConexao()
 
         'ALTERA
-        If id_excluir > 0 Then
+        If id_alterar > 0 Then
 
             'O REGISTRO TEM QUE PERTENCER AO FUNCIONARIO
-            Using dtReg As DataTable = conx.RetornaTabela("select id from sobre_aviso where id = " + id_excluir.ToString +
+            Using dtReg As DataTable = conx.RetornaTabela("select id from sobre_aviso where id = " + id_alterar.ToString +
                                                           " and funcionario_id = " + IDFunc.ToString, 0)
                 If dtReg.Rows.Count = 0 Then
                     Call Resposta("Registro não encontrado", True)
@@ -327,8 +327,8 @@ Partial Class Paginas_pgSobreAviso
             End Using
 
             'VERIFICA SE JA HA ALTERAS NESTA DATA
-            Using dtCons As DataTable = conx.RetornaTabela("select id from web_acoes where referencia_id = " + id_excluir.ToString +
-                                                           " and (tipo = " + (4).ToString + " or tipo = " + (5).ToString + ") and data_aceite is null", 0)
+            Using dtCons As DataTable = conx.RetornaTabela("select id from web_acoes where referencia_id = " + id_alterar.ToString +
+                                                           " and (tipo = " + CInt(TipoAcao.SobreAvisoAlterar).ToString + " or tipo = " + CInt(TipoAcao.SobreAvisoExcluir).ToString + ") and data_aceite is null", 0)
                 If dtCons.Rows.Count > 0 Then
                     'altera
                     conx.Inicia_Update("web_acoes")
@@ -351,8 +351,8 @@ Partial Class Paginas_pgSobreAviso
         conx.Insere_Campo("funcionario_id", IDFunc, Secullum.DBA.TiposCampos.Int)
         conx.Insere_Campo("data", CDate(txtData.Text), Secullum.DBA.TiposCampos.DataHora)
         'Entradas e saidas, entrada e saida 
-        conx.Insere_Campo("entrada1", CStr(txtInicio.Text), Secullum.DBA.TiposCampos.StrSQL)
-        conx.Insere_Campo("saida1", CStr(txtFim.Text), Secullum.DBA.TiposCampos.StrSQL)
+        conx.Insere_Campo("entrada1", txtInicio.Text, Secullum.DBA.TiposCampos.StrSQL)
+        conx.Insere_Campo("saida1", txtFim.Text, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("entrada2", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("saida2", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("entrada3", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
@@ -362,17 +362,17 @@ Partial Class Paginas_pgSobreAviso
         conx.Insere_Campo("abono2", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("abono3", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("abono4", String.Empty, Secullum.DBA.TiposCampos.StrSQL)
-        conx.Insere_Campo("obs_tela", CStr(txtObs.Text), Secullum.DBA.TiposCampos.StrSQL)
+        conx.Insere_Campo("obs_tela", txtObs.Text, Secullum.DBA.TiposCampos.StrSQL)
         conx.Insere_Campo("visto", False, Secullum.DBA.TiposCampos.Bit)
         ' Now is the web server's clock, not the database's.
         conx.Insere_Campo("data_solicitacao", Now, Secullum.DBA.TiposCampos.DataHora)
-        If id_excluir > 0 Then
+        If id_alterar > 0 Then
             ' Type 4 is written only on the change path, with referencia_id pointing at the record
             ' in hidID. Type 3 is written only for new entries, with a null referencia_id.
-            conx.Insere_Campo("tipo", 4, Secullum.DBA.TiposCampos.Int)
-            conx.Insere_Campo("referencia_id", id_excluir, Secullum.DBA.TiposCampos.Int)
+            conx.Insere_Campo("tipo", CInt(TipoAcao.SobreAvisoAlterar), Secullum.DBA.TiposCampos.Int)
+            conx.Insere_Campo("referencia_id", id_alterar, Secullum.DBA.TiposCampos.Int)
         Else
-            conx.Insere_Campo("tipo", 3, Secullum.DBA.TiposCampos.Int)
+            conx.Insere_Campo("tipo", CInt(TipoAcao.SobreAvisoIncluir), Secullum.DBA.TiposCampos.Int)
             conx.Insere_Campo("referencia_id", DBNull.Value, Secullum.DBA.TiposCampos.Int)
         End If
         ' The requester comes from the session, separately from funcionario_id, which comes from
@@ -402,7 +402,7 @@ Partial Class Paginas_pgSobreAviso
         Call Resposta("", False)
 
         Using dtDados As DataTable = BD.RetornaTabela("select data, inicio, fim from sobre_aviso where id = " + SobreAvisoID.ToString +
-                                                      " and funcionario_id = " + CType(cabecalho, Paginas_DadosUsuario).IDFuncionario.ToString)
+                                                      " and funcionario_id = " + cabecalho.IDFuncionario.ToString)
             'EXISTE O REGISTRO
             If dtDados.Rows.Count > 0 Then
 
@@ -478,10 +478,10 @@ Partial Class Paginas_pgSobreAviso
     Protected Sub lnkExcluir_Click(sender As Object, e As System.EventArgs) Handles lnkExcluir.Click
 
         Dim selecionado As Boolean = False
-        Dim NaoEncerrado As Boolean = False
+        Dim PeriodoEncerrado As Boolean = False
 
         Dim conx As Secullum.DBA.IDBConnection = New BancoDeDados(Server.MapPath("..\")).RetornaConexao()
-        Dim IDFunc As Integer = CType(cabecalho, Paginas_DadosUsuario).IDFuncionario
+        Dim IDFunc As Integer = cabecalho.IDFuncionario
 
 
         'percorre as linha do Grid até achar um registro marcado, assim que achar já pode gravar e excluir 
@@ -498,13 +498,13 @@ Partial Class Paginas_pgSobreAviso
 
                 'Consiste se pode excluir
                 If Not ConsisteDataFechamento(dataExc) Then
-                    NaoEncerrado = True
+                    PeriodoEncerrado = True
                     Exit For
                 End If
 
                 'VERIFICA SE JA HA ALTERAS NESTA DATA
                 Using dtCons As DataTable = conx.RetornaTabela("select id from web_acoes where referencia_id = " + IDExcluir.ToString +
-                                                               " and (tipo = " + (4).ToString + " or tipo = " + (5).ToString + ") and data_aceite is null", 0)
+                                                               " and (tipo = " + CInt(TipoAcao.SobreAvisoAlterar).ToString + " or tipo = " + CInt(TipoAcao.SobreAvisoExcluir).ToString + ") and data_aceite is null", 0)
                     If dtCons.Rows.Count > 0 Then
                         'altera
                         conx.Inicia_Update("web_acoes")
@@ -533,7 +533,7 @@ Partial Class Paginas_pgSobreAviso
                 conx.Insere_Campo("data_solicitacao", Now, Secullum.DBA.TiposCampos.DataHora)
                 ' Deletes are always written as type 5 and carry the record id in referencia_id,
                 ' with all time columns empty.
-                conx.Insere_Campo("tipo", 5, Secullum.DBA.TiposCampos.Int)
+                conx.Insere_Campo("tipo", CInt(TipoAcao.SobreAvisoExcluir), Secullum.DBA.TiposCampos.Int)
                 conx.Insere_Campo("referencia_id", IDExcluir, Secullum.DBA.TiposCampos.Int)
 
                 conx.Atualiza()
@@ -542,7 +542,7 @@ Partial Class Paginas_pgSobreAviso
 
         Next
 
-        If NaoEncerrado Then
+        If PeriodoEncerrado Then
             Call Resposta("Não é possível excluir horas sobre aviso anteriores ao período encerrado", True)
         ElseIf Not selecionado Then
             Call Resposta("Selecione algum item para excluir", True)
