@@ -146,9 +146,9 @@ Public Class GerTarefas
         tradutor.LerArquivoIdioma()
 
         ReDim aguardaThreadsTerminaremUmPasso(2)
-        aguardaThreadsTerminaremUmPasso(0) = New Threading.ManualResetEvent(True)
-        aguardaThreadsTerminaremUmPasso(1) = New Threading.ManualResetEvent(True)
-        aguardaThreadsTerminaremUmPasso(2) = New Threading.ManualResetEvent(True)
+        aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_INTEGRACAOBATIDAS) = New Threading.ManualResetEvent(True)
+        aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_AGENDACOMUNICACAO) = New Threading.ManualResetEvent(True)
+        aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_TESTAINTEGRACAOEXTERNA) = New Threading.ManualResetEvent(True)
 
         thrINTEGRACAO = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf IntegracaoBatidas))
         thrINTEGRACAO.Start()
@@ -361,8 +361,8 @@ Public Class GerTarefas
                 ' that this thread is between steps, and the thread then blocks until the backup
                 ' is done. With no backup pending, both this event and fazendoBackup are set and
                 ' nothing waits.
-                If aguardaThreadsTerminaremUmPasso(0).WaitOne(0) = False Then
-                    aguardaThreadsTerminaremUmPasso(0).Set()
+                If aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_INTEGRACAOBATIDAS).WaitOne(0) = False Then
+                    aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_INTEGRACAOBATIDAS).Set()
                     fazendoBackup.WaitOne()
                 End If
 
@@ -402,8 +402,8 @@ Public Class GerTarefas
         Do While True
 
             ' Same backup handshake as in IntegracaoBatidas, on event 2.
-            If aguardaThreadsTerminaremUmPasso(2).WaitOne(0) = False Then
-                aguardaThreadsTerminaremUmPasso(2).Set()
+            If aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_TESTAINTEGRACAOEXTERNA).WaitOne(0) = False Then
+                aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_TESTAINTEGRACAOEXTERNA).Set()
                 fazendoBackup.WaitOne()
             End If
 
@@ -529,7 +529,7 @@ Public Class GerTarefas
                                 ' or 2, and the reset event of a finished thread would never be
                                 ' set again, so the wait below would not end.
                                 For j As Integer = 0 To aguardaThreadsTerminaremUmPasso.Length - 1
-                                    If j = 0 Then
+                                    If j = NUMEROTHREAD_INTEGRACAOBATIDAS Then
                                         If thrINTEGRACAO.IsAlive Then
                                             aguardaThreadsTerminaremUmPasso(j).Reset()
                                         End If
@@ -699,7 +699,7 @@ Public Class GerTarefas
                                 End If
 
                                 Dim exp_jornada_atraso As Boolean
-                                If parametros(6).ToString = "1" Then
+                                If parametros(6) = "1" Then
                                     exp_jornada_atraso = True
                                 Else
                                     exp_jornada_atraso = False
@@ -712,7 +712,7 @@ Public Class GerTarefas
                                 grv = objEXP_BATIDAS.GerarBatidas(nome_arquivo, dini_exp, dfin_exp, _
                                                                    CShort(parametros(1)), CShort(parametros(0)), _
                                                                    CShort(parametros(2)), CShort(parametros(3)), exp_jornada_atraso, hora_minuto_inicial, _
-                                                                   CType(0, TipoOrdenacaoBatidas), False, False, "") - 1
+                                                                   TipoOrdenacaoBatidas.Funcionario, False, False, "") - 1
 
                                 Select Case grv
                                     Case 0
@@ -973,27 +973,27 @@ Public Class GerTarefas
         Dim ids_agenda_comu_a_executar As New List(Of Integer)
         ' Reused for every employee row read from the send list. They start as DBNull or zero
         ' once, before the loop.
-        Dim EquipCom, CodEquip, tipo_orig_desc As Object
+        Dim n_identificador, n_pis, data_ultimo_envio As Object
         Dim Nome As String
         Dim ret As TRetAdicionaFuncionarioEnvioRep
-        Dim Modelo As Short
-        Dim armazenar_online, versao_epron As Boolean
-        Dim perm_alterar_ho, perm_exc_reg, perm_alterar_afd As Object
+        Dim funcionario_id As Short
+        Dim nao_digital, master As Boolean
+        Dim n_provisorio, provisorio_data_fim, provisorio_data_ini As Object
         Dim tipo_operacao As TSituacaoRep
         Dim salvar_bat_tab_temp As Boolean
         Dim idx_end As Integer
 
-        Modelo = 0
-        EquipCom = DBNull.Value
-        CodEquip = DBNull.Value
+        funcionario_id = 0
+        n_identificador = DBNull.Value
+        n_pis = DBNull.Value
         Nome = ""
-        tipo_orig_desc = DBNull.Value
+        data_ultimo_envio = DBNull.Value
         tipo_operacao = 0
-        armazenar_online = False
-        versao_epron = False
-        perm_alterar_ho = DBNull.Value
-        perm_alterar_afd = DBNull.Value
-        perm_exc_reg = DBNull.Value
+        nao_digital = False
+        master = False
+        n_provisorio = DBNull.Value
+        provisorio_data_ini = DBNull.Value
+        provisorio_data_fim = DBNull.Value
 
         'evita que gere uma mensagem
         equip.NaoExibirMensagem = True
@@ -1003,8 +1003,8 @@ Public Class GerTarefas
             Try
 
                 ' Same backup handshake as in IntegracaoBatidas, on event 1.
-                If aguardaThreadsTerminaremUmPasso(1).WaitOne(0) = False Then
-                    aguardaThreadsTerminaremUmPasso(1).Set()
+                If aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_AGENDACOMUNICACAO).WaitOne(0) = False Then
+                    aguardaThreadsTerminaremUmPasso(NUMEROTHREAD_AGENDACOMUNICACAO).Set()
                     fazendoBackup.WaitOne()
                 End If
 
@@ -1116,10 +1116,10 @@ Public Class GerTarefas
 
                                         equip.AbreListaFuncionariosEnvioRep(equip.Id)
 
-                                        Do While equip.RetornaDadosListaFuncionariosEnvioRep(Modelo, EquipCom, CodEquip, Nome, tipo_orig_desc, tipo_operacao, armazenar_online, _
-                                                                                               versao_epron, perm_alterar_ho, perm_alterar_afd, perm_exc_reg)
+                                        Do While equip.RetornaDadosListaFuncionariosEnvioRep(funcionario_id, n_identificador, n_pis, Nome, data_ultimo_envio, tipo_operacao, nao_digital, _
+                                                                                               master, n_provisorio, provisorio_data_ini, provisorio_data_fim)
 
-                                            ret = equip.PreparaFuncionarioEnvioRep(Modelo, EquipCom, CodEquip, Nome, tipo_operacao, armazenar_online, versao_epron, perm_alterar_ho, perm_alterar_afd, perm_exc_reg)
+                                            ret = equip.PreparaFuncionarioEnvioRep(funcionario_id, n_identificador, n_pis, Nome, tipo_operacao, nao_digital, master, n_provisorio, provisorio_data_ini, provisorio_data_fim)
 
                                             ' exclusiva means the employee was left out because
                                             ' another one has the same PIS.
@@ -1127,7 +1127,7 @@ Public Class GerTarefas
                                                 GravaLogTarefas(tradutor.TraduzPalavra("Não é possível adicionar o funcionário", False, False) & " '" & Nome & "' " & tradutor.TraduzPalavra("na lista de envio pois já existe outro com o mesmo Nº PIS que ele", False, False))
                                             End If
 
-                                            GravaLogTarefas(String.Format("{0} - N.PIS: {1} - Nome: {2}", RetornaNomeSituacao(tipo_operacao), CodEquip, Nome))
+                                            GravaLogTarefas(String.Format("{0} - N.PIS: {1} - Nome: {2}", RetornaNomeSituacao(tipo_operacao), n_pis, Nome))
 
                                         Loop
 
