@@ -804,7 +804,7 @@ Class Inner
         Dim Tipo, Mes, Dia, Ano, Hora, Minuto As Byte
 
         Do
-            Ret = ColetarBilhete(Integer.Parse(equip.codigo), Tipo, Mes, Dia, Ano, Hora, Minuto, cracha)
+            Ret = ColetarBilhete(Integer.Parse(equip.codigo), Tipo, Dia, Mes, Ano, Hora, Minuto, cracha)
             If Ret = RET_COMANDO_OK Then
                 ' Types above 99 are reduced by 100, and only types below 12 are kept. Type
                 ' 111 becomes 11 and is recorded as an exit.
@@ -813,12 +813,10 @@ Class Inner
                 End If
                 If Tipo < 12 Then
                     reg = Nothing
-                    ' Per the declaration, the third argument is Dia and the fourth is Mes, so
-                    ' here Mes receives the day and Dia the month. The string is therefore
-                    ' day/month/year with two digits each, and Date.Parse reads it under the
-                    ' current culture.
-                    reg.data = Date.Parse(Mes.ToString("00") & "/" & Dia.ToString("00") & "/" & Ano.ToString("00").ToString())
-                    reg.hora = Hora.ToString("00") & ":" & Minuto.ToString("00").ToString
+                    ' The string is day/month/year with two digits each, and Date.Parse reads
+                    ' it under the current culture.
+                    reg.data = Date.Parse(Dia.ToString("00") & "/" & Mes.ToString("00") & "/" & Ano.ToString("00"))
+                    reg.hora = Hora.ToString("00") & ":" & Minuto.ToString("00")
                     ' Only the first 16 characters of the card field are kept.
                     reg.cracha = cracha.ToString.Substring(0, 16)
                     reg.saida = Tipo = 11

@@ -243,7 +243,7 @@ Public Class Online
                            ByVal funcao As Byte, ByVal teclado As Boolean, ByVal datahora As Date) As [sResposta]
 
         Dim Resposta As New [sResposta]
-        Dim indice_equip = RetornaIndiceEquipamento(equipamento.ToString)
+        Dim indice_equip = RetornaIndiceEquipamento(equipamento)
 
         If Not usar_datahora_equips Then datahora = Date.Now
         Resposta.Negado = Not _
@@ -314,7 +314,7 @@ Public Class Online
 
 #Region "Comunicação Kernel"
     Private Sub oKernel_OnExistOff(ByVal pThreadIndex As Integer, ByVal pCount As Integer, ByVal pNumRel As Byte) Handles oKernel.OnExistOff
-        Dim retorno_msg As String = ""
+        Dim matricula As String = ""
         Dim negado As Boolean
         Dim arq_batidas As New ArquivoBatidas
 
@@ -323,7 +323,7 @@ Public Class Online
             log_comu.SalvarLinha(LogComunicacao.TipoRegistro.Evento, "Existem Registros Offline - Equipamento: " & equipamentos(indice_equip).Codigo)
             Dim sofFLAG As Kernel7x.SFlagRegistro
             Dim batimento, saida, master As Boolean
-            Dim sc As Byte
+            Dim tipo As Byte
             Dim fe As Kernel7x.SFonteEntrada
             Dim data As DateTime
             Dim funcao As Byte
@@ -335,15 +335,15 @@ Public Class Online
                     Dim cont As Integer = 0
                     Dim paginas As Integer = oKernel.QuantRegsColetados(pThreadIndex)
                     While cont < paginas
-                        oKernel.RegistroOff(pThreadIndex, funcao, sc, retorno_msg, data, sofFLAG, batimento, master, saida, negado, fe, neg)
+                        oKernel.RegistroOff(pThreadIndex, tipo, funcao, matricula, data, sofFLAG, saida, master, batimento, negado, fe, neg)
                         If Not negado Then
-                            If sc = 255 Then
-                                sc = 0
+                            If funcao = 255 Then
+                                funcao = 0
                             Else
-                                sc += 1
+                                funcao += 1
                             End If
-                            InsereRegistro(data.Date, data.ToString("HH:mm"), retorno_msg, equipamentos(indice_equip).ID, batimento, sc.ToString)
-                            arq_batidas.InsereRegistro(retorno_msg, data.Date, data.ToString("HH:mm"), CInt(equipamentos(indice_equip).Codigo), batimento, sc)
+                            InsereRegistro(data.Date, data.ToString("HH:mm"), matricula, equipamentos(indice_equip).ID, saida, funcao.ToString)
+                            arq_batidas.InsereRegistro(matricula, data.Date, data.ToString("HH:mm"), CInt(equipamentos(indice_equip).Codigo), saida, funcao)
                         End If
                         cont += 1
                     End While
@@ -369,15 +369,15 @@ Public Class Online
             Dim fe As Kernel7x.SFonteEntrada
             Dim data As DateTime
             Dim funcao As Byte
-            Dim retorno_msg As String = ""
+            Dim matricula As String = ""
             Dim negado As Boolean
             Dim neg As Kernel7x.STipoNegado
             Dim resposta As Kernel7x.SAcessoOnline
             Dim RespostaWS As sResposta
 
-            oKernel.RegistroOn(pThreadIndex, tipo, funcao, retorno_msg, data, sofFLAG, saida, master, batimento, negado, fe, neg)
+            oKernel.RegistroOn(pThreadIndex, tipo, funcao, matricula, data, sofFLAG, saida, master, batimento, negado, fe, neg)
 
-            log_comu.SalvarLinha(retorno_msg, data.Date, data.ToString("HH:mm:ss"), equipamentos(indice_equip).Codigo, _
+            log_comu.SalvarLinha(matricula, data.Date, data.ToString("HH:mm:ss"), equipamentos(indice_equip).Codigo, _
                                  master, funcao, negado, saida, _
                                  Not (equipamentos(indice_equip).Catraca AndAlso sofFLAG <> SFlagRegistro.RegERROGIRO))
 
@@ -389,7 +389,7 @@ Public Class Online
                 Else
                     funcao += 1
                 End If
-                RespostaWS = ProcessaAcesso(retorno_msg, saida, master, equipamentos(indice_equip).Codigo, funcao, (fe = Kernel7x.SFonteEntrada.FonteBio_Teclado_Numerico), data)
+                RespostaWS = ProcessaAcesso(matricula, saida, master, equipamentos(indice_equip).Codigo, funcao, (fe = Kernel7x.SFonteEntrada.FonteBio_Teclado_Numerico), data)
                 If RespostaWS.Negado Then
                     resposta = Kernel7x.SAcessoOnline.AcessoOnline_NEGADO
                 Else
@@ -397,7 +397,7 @@ Public Class Online
                 End If
                 oKernel.RespostaOn(pThreadIndex, resposta, RespostaWS.Mensagem, _
                                    3)
-                log_comu.SalvarLinha(1, _
+                log_comu.SalvarLinha(LogComunicacao.TipoRegistro.Enviados, _
                                      CInt(equipamentos(indice_equip).Codigo).ToString("000") & " " & _
                                      RespostaWS.Mensagem & " " & _
                                      CInt(resposta).ToString)
@@ -552,10 +552,10 @@ Public Class Online
                     Dim dr As DataRow
                     For Each dr In dt2.Rows
                         If fechando_servico Then Exit For
-                        Dim tmp() As Byte = CType(dr("template"), Byte())
+                        Dim template() As Byte = CType(dr("template"), Byte())
                         WTPL.Length = 0
-                        For i As Integer = 0 To tmp.GetUpperBound(0)
-                            WTPL.Append(Chr(tmp(i)))
+                        For i As Integer = 0 To template.GetUpperBound(0)
+                            WTPL.Append(Chr(template(i)))
                         Next
                         If Not oKernel.Bio_CarregaTemplate(.SetUser(WTPL.ToString, dr("n_identificador").ToString, CBool(dr("master")))) Then
                             Throw New Exception("Chave de biometria excedeu o limite")
@@ -593,13 +593,13 @@ Public Class Online
 #Region "Inserir Inner"
     Private Sub oInner_RegistrosOff(ByVal Codigo As String, ByVal Registros As System.Collections.Generic.List(Of Inner.sRegistro)) Handles oInner.RegistrosOff
         Try
-            Dim athr As New ArquivoBatidas
+            Dim arq_batidas As New ArquivoBatidas
             Dim linha As Inner.sRegistro
             For Each linha In Registros
                 InsereRegistro(linha.data, linha.hora, linha.cracha, equipamentos(RetornaIndiceEquipamento(Codigo)).ID, linha.saida, "0")
-                athr.InsereRegistro(linha.cracha, linha.data, linha.hora, Integer.Parse(Codigo), linha.saida, 0)
+                arq_batidas.InsereRegistro(linha.cracha, linha.data, linha.hora, Integer.Parse(Codigo), linha.saida, 0)
             Next
-            athr.Salvar()
+            arq_batidas.Salvar()
         Catch ex As Exception
             GravaLog(ex)
         End Try
@@ -629,7 +629,7 @@ Public Class Online
                 End If
                 Dim resposta = ProcessaAcesso(Cracha, Tipo = Inner.TipoRegistroOnline.Saida, Master, Codigo, Funcao, Teclado, Now)
                 oInner.Responder(Codigo, resposta.Mensagem, Tipo = Inner.TipoRegistroOnline.Saida, resposta.Negado, Funcao <> 0)
-                log_comu.SalvarLinha(1, Integer.Parse(Codigo).ToString("000") & " " & resposta.Mensagem)
+                log_comu.SalvarLinha(LogComunicacao.TipoRegistro.Enviados, Integer.Parse(Codigo).ToString("000") & " " & resposta.Mensagem)
             End If
         Catch ex As Exception
             GravaLog(ex)
@@ -710,7 +710,7 @@ Public Class Online
             SyncLock lockREGS
                 tmrImportar.Stop()
                 tmrImportar.Start()
-                oREGS.IncluirRegistro(data, hora, cracha, equipamento_id, saida, funcao, nsr, If(porPis, 2, 0), -1)
+                oREGS.IncluirRegistro(data, hora, cracha, equipamento_id, saida, funcao, nsr, If(porPis, Ponto4DLL.TipoCampoImportacao.Pis, Ponto4DLL.TipoCampoImportacao.Inteiro), -1)
             End SyncLock
         Catch ex As Exception
             GravaLog(ex)
@@ -789,15 +789,15 @@ Public Class Online
 
     Public Sub ReconectarBancoDeDados()
         Dim msg_erro As String = ""
-        Dim msg As Exception
+        Dim erro As Exception
         Dim i As Integer
 
         Try
             Do
                 msg_erro = oPonto4.ReconectarBancoDeDados()
                 If msg_erro IsNot Nothing AndAlso msg_erro.Length <> 0 Then
-                    msg = New Exception("Tentativa de reconexão - " & msg_erro)
-                    GravaLog(msg)
+                    erro = New Exception("Tentativa de reconexão - " & msg_erro)
+                    GravaLog(erro)
                 Else
                     Exit Do
                 End If
@@ -1312,14 +1312,14 @@ Public Class Online
                                               resposta.Erro = False
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
-                                              Dim toltot As Integer = 0
+                                              Dim tot_sirenes As Integer = 0
                                               For Each dr As DataRow In Sirenes.Rows
                                                   oKernel.Add_Acionamento(equipamentos(indice_equip).ThreadIndex, CDate(dr("horario")), CByte(dr("tempo")), CBool(dr("domingo")), CBool(dr("segunda")), CBool(dr("terca")), CBool(dr("quarta")), CBool(dr("quinta")), CBool(dr("sexta")), CBool(dr("sabado")), CBool(dr("feriado")))
                                                   If _cancelouComu Then Return resposta
-                                                  toltot += 1
+                                                  tot_sirenes += 1
                                               Next
 
-                                              InformaProgresso(String.Format("Enviando {0} sirene(s)", toltot), 0, 0)
+                                              InformaProgresso(String.Format("Enviando {0} sirene(s)", tot_sirenes), 0, 0)
                                               _tentativasGprs = 0
                                               While True
                                                   If _cancelouComu Then Return resposta
@@ -1342,14 +1342,14 @@ Public Class Online
                                               resposta.Erro = False
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
-                                              Dim toltot As Integer = 0
+                                              Dim tot_feriados As Integer = 0
                                               For Each dr As DataRow In Feriados.Rows
                                                   oKernel.Add_Feriado(equipamentos(indice_equip).ThreadIndex, CDate(dr("data")))
                                                   If _cancelouComu Then Return resposta
-                                                  toltot += 1
+                                                  tot_feriados += 1
                                               Next
 
-                                              InformaProgresso(String.Format("Enviando {0} feriado(s)", toltot), 0, 0)
+                                              InformaProgresso(String.Format("Enviando {0} feriado(s)", tot_feriados), 0, 0)
                                               _tentativasGprs = 0
                                               While True
                                                   If _cancelouComu Then Return resposta
@@ -1372,14 +1372,14 @@ Public Class Online
                                               resposta.Erro = False
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
-                                              Dim toltot As Integer = 0
+                                              Dim tot_mensagens As Integer = 0
                                               For Each dr As DataRow In Mensagens.Rows
                                                   oKernel.Add_MsgEspec(equipamentos(indice_equip).ThreadIndex, SMsgEstilo.MsgEstilo_SUBSTITUICAO, CByte(dr("tempo")), dr("linha1").ToString, dr("linha2").ToString, dr("matriculas").ToString, CDate(dr("data")), CBool(dr("todos_dias")))
                                                   If _cancelouComu Then Return resposta
-                                                  toltot += 1
+                                                  tot_mensagens += 1
                                               Next
 
-                                              InformaProgresso(String.Format("Enviando {0} mensagens", toltot), 0, 0)
+                                              InformaProgresso(String.Format("Enviando {0} mensagens", tot_mensagens), 0, 0)
                                               _tentativasGprs = 0
                                               While True
                                                   If _cancelouComu Then Return resposta
@@ -1402,14 +1402,14 @@ Public Class Online
                                               resposta.Erro = False
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
-                                              Dim toltot As Integer = 0
+                                              Dim tot_funcoes As Integer = 0
                                               For Each dr As DataRow In Funcoes.Rows
                                                   oKernel.Add_Funcao(equipamentos(indice_equip).ThreadIndex, CBool(dr("ativar")), CBool(dr("liberar_acesso")), dr("mensagem").ToString, CByte(dr("tempo")))
                                                   If _cancelouComu Then Return resposta
-                                                  toltot += 1
+                                                  tot_funcoes += 1
                                               Next
 
-                                              InformaProgresso(String.Format("Enviando {0} funções", toltot), 0, 0)
+                                              InformaProgresso(String.Format("Enviando {0} funções", tot_funcoes), 0, 0)
                                               _tentativasGprs = 0
                                               While True
                                                   If _cancelouComu Then Return resposta
@@ -1432,18 +1432,18 @@ Public Class Online
                                               resposta.Erro = False
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
-                                              Dim tipo, sc As Byte
-                                              Dim pre, master, batimento, negado As Boolean
-                                              Dim ult_mens As String = ""
+                                              Dim tipo, funcao As Byte
+                                              Dim saida, master, batimento, negado As Boolean
+                                              Dim matricula As String = ""
                                               Dim data As DateTime
                                               Dim sofFLAG As SFlagRegistro
                                               Dim fe As SFonteEntrada
                                               Dim neg As STipoNegado
                                               Dim ok_pct As Boolean
 
-                                              sc = 0
+                                              funcao = 0
                                               tipo = 0
-                                              ult_mens = ""
+                                              matricula = ""
                                               data = Nothing
                                               sofFLAG = Nothing
 
@@ -1503,8 +1503,8 @@ Public Class Online
 
                                                           limit = oKernel.QuantRegsColetados(equipamentos(indice_equip).ThreadIndex)
                                                           For i = 1 To limit
-                                                              oKernel.RegistroOff(equipamentos(indice_equip).ThreadIndex, tipo, sc, ult_mens, data, sofFLAG, pre, master, batimento, negado, fe, neg)
-                                                              Dados.Rows.Add(data, pre, ult_mens, tipo, sc, negado, sofFLAG)
+                                                              oKernel.RegistroOff(equipamentos(indice_equip).ThreadIndex, tipo, funcao, matricula, data, sofFLAG, saida, master, batimento, negado, fe, neg)
+                                                              Dados.Rows.Add(data, saida, matricula, tipo, funcao, negado, sofFLAG)
                                                           Next
 
                                                           _tentativasGprs = 0
@@ -1682,12 +1682,12 @@ FIM:
                                                       Exit For
                                                   End If
 
-                                                  Dim tmp(resp.Length - 5) As Byte
-                                                  For i = 0 To tmp.Length - 1
-                                                      tmp(i) = Asc(resp.Chars(i + 4))
+                                                  Dim template(resp.Length - 5) As Byte
+                                                  For i = 0 To template.Length - 1
+                                                      template(i) = Asc(resp.Chars(i + 4))
                                                   Next
 
-                                                  Dados.Rows.Add(dr("template_codigo").ToString, tmp)
+                                                  Dados.Rows.Add(dr("template_codigo").ToString, template)
                                               Next
 
                                               oKernel.EndLargeTransfer(equipamentos(indice_equip).ThreadIndex)
@@ -1703,7 +1703,7 @@ FIM:
                                               resposta.Mensagem = "Comunicação concluída com êxito"
 
                                               Dim count As Integer = 0
-                                              Dim data() As Byte
+                                              Dim template() As Byte
                                               Dim wtpl As New System.Text.StringBuilder
                                               Dim matricula As String = ""
                                               Dim w_temp As String = ""
@@ -1719,11 +1719,11 @@ FIM:
                                                                                            count, Lista.Rows.Count), _
                                                                              count, Lista.Rows.Count)
 
-                                                  data = CType(dr("template"), Byte())
+                                                  template = CType(dr("template"), Byte())
 
                                                   wtpl.Length = 0
-                                                  For i As Integer = 0 To data.GetUpperBound(0)
-                                                      wtpl.Append(Chr(data(i)))
+                                                  For i As Integer = 0 To template.GetUpperBound(0)
+                                                      wtpl.Append(Chr(template(i)))
                                                   Next
 
                                                   'Caso esteja enviando uma digital de uma matricula diferente da anterior apagar as digitais da matricula.
@@ -1744,17 +1744,17 @@ FIM:
                                                       End If
 
                                                       If exist_usuario Then
-                                                          Dim e1 As Integer = 1
+                                                          Dim tentativa_apagar As Integer = 1
                                                           While True
                                                               If _cancelouComu Then Exit For
                                                               If oKernel.Bio_DelTemplate(equipamentos(indice_equip).ThreadIndex, dr("template_codigo"), False) Then Exit While
-                                                              If e1 = N_TENTATIVAS Then
+                                                              If tentativa_apagar = N_TENTATIVAS Then
                                                                   resposta.Erro = True
                                                                   resposta.Mensagem = "Houve um erro ao apagar as digitais da pessoa '" & CStr(dr("n_identificador")) & "'."
                                                                   Exit For
                                                               End If
                                                               Threading.Thread.Sleep(3000)
-                                                              e1 += 1
+                                                              tentativa_apagar += 1
                                                           End While
                                                       End If
                                                   End If
@@ -1779,18 +1779,18 @@ FIM:
                                                       Exit For
                                                   End If
 
-                                                  Dim e3 As Integer = 1
+                                                  Dim tentativa_enviar As Integer = 1
                                                   While True
                                                       If _cancelouComu Then Exit For
                                                       If oKernel.Bio_EnvTemplate(equipamentos(indice_equip).ThreadIndex, w_temp) Then
                                                           Exit While
-                                                      ElseIf e3 = 5 Then
+                                                      ElseIf tentativa_enviar = N_TENTATIVAS Then
                                                           resposta.Erro = True
                                                           resposta.Mensagem = "Houve um erro ao enviar a digital '" & dr("n_identificador").ToString() & "'."
                                                           Exit For
                                                       End If
                                                       Threading.Thread.Sleep(1000)
-                                                      e3 += 1
+                                                      tentativa_enviar += 1
                                                   End While
 
                                               Next
@@ -1873,14 +1873,14 @@ FIM:
                                                   verificar_digital = dr("verificar_digital")
                                                   Select Case dr("operacao").ToString.ToUpper
                                                       Case "I"
-                                                          operacao = 0
+                                                          operacao = SOperacaoUsuarioEquipamento.UsuarioEquip_INCLUIR
                                                       Case "A"
-                                                          operacao = 1
+                                                          operacao = SOperacaoUsuarioEquipamento.UsuarioEquip_ALTERAR
                                                       Case "E"
-                                                          operacao = 2
+                                                          operacao = SOperacaoUsuarioEquipamento.UsuarioEquip_DELETE
                                                   End Select
 
-                                                  If operacao = 2 Then
+                                                  If operacao = SOperacaoUsuarioEquipamento.UsuarioEquip_DELETE Then
                                                       lista.Add(pis)
                                                       Continue For
                                                   End If
@@ -2045,9 +2045,9 @@ FIM:
     Public Function RetornaStatusComunicacao(ByVal EquipamentoId As Integer) As Boolean Implements IServidorComunicacao.RetornaStatusComunicacao
         Dim conectado As Boolean = False
 
-        For Each g In equipamentos
-            If g.ID = EquipamentoId Then
-                conectado = g.Conectado
+        For Each eq In equipamentos
+            If eq.ID = EquipamentoId Then
+                conectado = eq.Conectado
                 Exit For
             End If
         Next
@@ -2100,12 +2100,12 @@ FIM:
 
             SalvarRecebidos(linhaAfd)
 
-            Dim cei = linhaAfd.Substring(0, 9)
+            Dim nsr = linhaAfd.Substring(0, 9)
             Dim dataRegistro As New Date(linhaAfd.Substring(14, 4), linhaAfd.Substring(12, 2), linhaAfd.Substring(10, 2))
             Dim horaRegistro = linhaAfd.Substring(18, 2) & ":" & linhaAfd.Substring(20, 2)
             Dim pis = linhaAfd.Substring(22, 12)
 
-            InsereRegistro(dataRegistro, horaRegistro, pis, equipamentos(indiceEquipamento).ID, False, "0", cei, True)
+            InsereRegistro(dataRegistro, horaRegistro, pis, equipamentos(indiceEquipamento).ID, False, "0", nsr, True)
             log_comu.SalvarLinha(pis, dataRegistro, horaRegistro, _
                                  equipamentos(indiceEquipamento).Codigo, False, 0, False, False, True)
         Catch ex As Exception

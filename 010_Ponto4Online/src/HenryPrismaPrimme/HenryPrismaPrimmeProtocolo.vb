@@ -146,12 +146,12 @@ Namespace HenryPrismaPrimme
             Dim novoBuffer(0) As Byte
 
             'Inicializa Variáveis
-            Dim tamanhoBuffer As Integer
+            Dim posicao As Integer
             Dim indice As Integer = 0
 
             'Passa por todas as informações retornadas, depois do 0x02 e dos 2 bytes de tamanho
-            For tamanhoBuffer = 3 To bufferComu.Length - 3
-                If bufferComu(tamanhoBuffer) = PC_SEPARADOR_BYTE Then
+            For posicao = 3 To bufferComu.Length - 3
+                If bufferComu(posicao) = PC_SEPARADOR_BYTE Then
                     indice += 1
 
                     'Valida se é o terceiro separador, aí encontrou o inicio da mensagem
@@ -165,16 +165,16 @@ Namespace HenryPrismaPrimme
                 Array.Resize(novoBuffer, 0)
             Else
                 'Incrementa para pular o separador 0x2B
-                tamanhoBuffer += 1
+                posicao += 1
 
                 'Passa a variável indice a ter o tamanho do novo Array, sem o checksum e o byte final
-                indice = bufferComu.Length - tamanhoBuffer - 2
+                indice = bufferComu.Length - posicao - 2
 
                 'Redefine o tamanho do novo array
                 Array.Resize(novoBuffer, indice)
 
                 'Copia para o novo buffer
-                Array.Copy(bufferComu, tamanhoBuffer, novoBuffer, 0, indice)
+                Array.Copy(bufferComu, posicao, novoBuffer, 0, indice)
             End If
 
             Return novoBuffer
