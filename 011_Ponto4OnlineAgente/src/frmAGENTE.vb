@@ -242,14 +242,14 @@ Public Class frmAGENTE
             p.Kill()
         Next
 
-        Dim AgentePath As String = Application.StartupPath
+        Dim StatusComunicacaoPath As String = Application.StartupPath
         ' The executable is expected in the same folder as this program.
-        If Not AgentePath.EndsWith("\") Then
-            AgentePath &= "\"
+        If Not StatusComunicacaoPath.EndsWith("\") Then
+            StatusComunicacaoPath &= "\"
         End If
-        AgentePath &= "StatusComunicacao.exe"
+        StatusComunicacaoPath &= "StatusComunicacao.exe"
 
-        Process.Start(AgentePath)
+        Process.Start(StatusComunicacaoPath)
     End Sub
 
 End Class
