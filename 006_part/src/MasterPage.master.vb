@@ -28,7 +28,7 @@ Public Partial Class Paginas_MasterPage
         MyBase.AddedControl(control, index)
     End Sub
 
-    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+    Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
 
         ' Visitors without a session go to login, except on pgErro.aspx, so the error page can
         ' still be shown without logging in. Response.Redirect ends the response, so nothing below
