@@ -137,7 +137,7 @@ Public Class Paginas_pgLogin
             End If
 
             ' The file's mere presence switches the background.
-            If IO.File.Exists(Server.MapPath("..\") & "\imagens\login_fundo_especial.jpg") Then
+            If IO.File.Exists(Server.MapPath("..\") & "\Imagens\login_fundo_especial.jpg") Then
                 Me.fundo.Style("background") = "url('../Imagens/login_fundo_especial.jpg') repeat;"
                 Me.separador.Style("visibility") = "hidden"
             End If

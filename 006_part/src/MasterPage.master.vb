@@ -46,7 +46,7 @@ Public Partial Class Paginas_MasterPage
         End If
 
         ' The default logo from the markup stays unless the special file exists.
-        If System.IO.File.Exists(Me.Server.MapPath("..\") & "\imagens\" & "master_logo_especial.jpg") Then
+        If System.IO.File.Exists(Me.Server.MapPath("..\") & "\Imagens\" & "master_logo_especial.jpg") Then
             Me.divLogo.Style.Item("background-image") = "url('../Imagens/master_logo_especial.jpg');"
         End If
     End Sub

@@ -153,6 +153,17 @@ Public Class WebTests
         Return n
     End Function
 
+    ''' <summary>Opens a page while the special image arquivo stands in the site's Imagens.</summary>
+    Private Sub Especial(arquivo As String, abre As Action)
+        Dim caminho = Path.Combine(site.Pasta, "web", "Imagens", arquivo)
+        File.WriteAllText(caminho, "")
+        Try
+            abre()
+        Finally
+            File.Delete(caminho)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Login_TituloCookiesRecusasEEntrada()
         Dim n As New Navegador()
@@ -164,6 +175,8 @@ Public Class WebTests
         Assert.DoesNotContain("lblSlogan", n.Html)
         Assert.Contains("value=""300"" name=""txtUsuario""", n.Html)
         Assert.Contains("selected=""selected"" value=""Nº Identificador""", n.Html)
+        Especial("login_fundo_especial.jpg", Sub() n.Abre(site.Url & "pgLogin.aspx"))
+        Assert.Matches("id=""fundo""[^>]*login_fundo_especial.jpg", n.Html)
 
         For Each c In {({"99", "s1", "Usuário não encontrado"}), ({"40", "s4", "Usuário bloqueado"}), ({"10", "x", "Senha inválida"}),
                        ({"50", "", "Não é possível fazer login com senha em branco"})}
@@ -218,6 +231,9 @@ Public Class WebTests
         Assert.DoesNotContain("pgPeriodoEncerrado.aspx", carla.Html)
         Assert.Equal(200, bruno.Status)
         Assert.DoesNotContain("Movimentações", bruno.Html)
+        Assert.Matches("id=""ctl00_divLogo""[^>]*master_logo.jpg", bruno.Html)
+        Especial("master_logo_especial.jpg", Sub() bruno.Abre(site.Url & "pgErro.aspx?msg=x"))
+        Assert.Matches("id=""ctl00_divLogo""[^>]*master_logo_especial.jpg", bruno.Html)
 
         ' A request without a User-Agent header.
         Using r = CType(WebRequest.Create(site.Url & "pgErro.aspx?msg=x").GetResponse(), HttpWebResponse)
